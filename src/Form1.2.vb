@@ -16,6 +16,7 @@ Partial Public Class Form1
     Dim alarm_timeout As Boolean = False
     Dim gps_data(2, 3) As String
     Dim gps_debug As String = ""
+    Dim gps_out As Boolean = False
 
     'Cores
     Dim cor_cinza As New Pen(Color.LightGray)
@@ -193,7 +194,7 @@ Partial Public Class Form1
 
         For Each afile In filesselected
 
-            Dim objReader As New IO.StreamReader(Application.StartupPath & "\transponder_lists\" & afile.ToString)
+            Dim objReader As New IO.StreamReader(Application.StartupPath & "\transponder_lists\" & afile.Name)
 
             ' Reads until the section header; the line right after it must carry the orbital
             ' position.

@@ -342,6 +342,16 @@ Partial Public Class Form1
 
 end_selection:
 
+        load_settings()
+
+    End Sub
+
+    ''' <summary>
+    ''' Everything Form1_Load does once the activation check has passed: ports, stored settings,
+    ''' drawing surfaces, data files and the generator ranges.
+    ''' </summary>
+    Public Sub load_settings()
+
         Button22.BackColor = System.Drawing.Color.Gray
         Button28.BackColor = System.Drawing.Color.Gray
         Button31.BackColor = System.Drawing.Color.Gray

@@ -1,0 +1,128 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports Microsoft.Win32
+
+''' <summary>
+''' Runs every test on one long-lived UI thread, starts the program behind its activation check
+''' and answers modal dialogs while they are open.
+''' </summary>
+Public Module Harness
+
+    Private uiThread As Thread
+    Private host As Form
+    Public ReadOnly BuildFolder As String = Path.GetDirectoryName(GetType(TorveTix.Form1).Assembly.Location)
+
+    Private Sub EnsureStarted()
+        If host IsNot Nothing Then Exit Sub
+        Dim ready As New ManualResetEvent(False)
+        uiThread = New Thread(Sub()
+                                  host = New Form With {.ShowInTaskbar = False, .Opacity = 0}
+                                  Dim h = host.Handle
+                                  ready.Set()
+                                  Application.Run()
+                              End Sub)
+        uiThread.SetApartmentState(ApartmentState.STA)
+        uiThread.IsBackground = True
+        uiThread.Start()
+        ready.WaitOne()
+    End Sub
+
+    ''' <summary>Runs the action on the UI thread and rethrows what it threw.</summary>
+    Public Sub OnUi(ByVal action As Action)
+        EnsureStarted()
+        Dim failure As Exception = Nothing
+        host.Invoke(New MethodInvoker(Sub()
+                                          Try
+                                              action()
+                                          Catch ex As Exception
+                                              failure = ex
+                                          End Try
+                                      End Sub))
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    ''' <summary>
+    ''' A fresh working folder holding the program's data files, the program's registry key
+    ''' removed, then Form1 created, Form1_Load's part behind the activation check run and the
+    ''' window shown. Form1_Load itself stays unhooked, so the check is never passed.
+    ''' </summary>
+    Public Function StartProgram(Optional ByVal prepare As Action(Of String) = Nothing) As TorveTix.Form1
+        CloseProgram()
+        Dim work As String = Path.Combine(Path.GetTempPath(), "torvetix-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(work)
+        For Each f In Directory.GetFiles(BuildFolder)
+            Dim ext = Path.GetExtension(f).ToLower
+            If ext = ".ini" OrElse ext = ".txt" OrElse ext = ".wav" Then File.Copy(f, Path.Combine(work, Path.GetFileName(f)))
+        Next
+        ' Application.StartupPath is the runner's folder here; the satellite lists go beside it.
+        Dim lists As String = Path.Combine(Application.StartupPath, "transponder_lists")
+        Directory.CreateDirectory(lists)
+        For Each f In Directory.GetFiles(Path.Combine(BuildFolder, "transponder_lists"))
+            File.Copy(f, Path.Combine(lists, Path.GetFileName(f)), True)
+        Next
+        Environment.CurrentDirectory = work
+        Registry.CurrentUser.DeleteSubKeyTree("Software\SMA Simple Spectrum", False)
+        If prepare IsNot Nothing Then prepare(work)
+        Dim main As TorveTix.Form1 = Nothing
+        OnUi(Sub()
+                 main = TorveTix.My.MyProject.Forms.Form1
+                 Dim load As EventHandler = CType([Delegate].CreateDelegate(GetType(EventHandler), main, "Form1_Load"), EventHandler)
+                 RemoveHandler main.Load, load
+                 main.read_transponder_lists()
+                 SetField(main, "save_trace", CByte(10))
+                 main.load_settings()
+                 main.Show()
+                 Application.DoEvents()
+             End Sub)
+        Return main
+    End Function
+
+    ''' <summary>Closes the window as a person would (FormClosing runs) and drops the default instance.</summary>
+    Public Sub CloseProgram()
+        If host Is Nothing Then Exit Sub
+        OnUi(Sub()
+                 If TorveTix.My.MyProject.Forms.m_Form1 IsNot Nothing Then
+                     TorveTix.My.MyProject.Forms.Form1.Close()
+                     TorveTix.My.MyProject.Forms.Form1 = Nothing
+                 End If
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next showing of a modal dialog: once it is visible, the action runs on it
+    ''' (pressing its keys); the action must close it.
+    ''' </summary>
+    Public Sub WhenShown(ByVal dialog As Form, ByVal action As Action)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               If dialog.Visible Then
+                                   t.Stop()
+                                   t.Dispose()
+                                   action()
+                               End If
+                           End Sub
+        t.Start()
+    End Sub
+
+    ''' <summary>Lets the window process its messages and timers for the given time.</summary>
+    Public Sub Pump(ByVal milliseconds As Integer)
+        Dim until = DateTime.Now.AddMilliseconds(milliseconds)
+        While DateTime.Now < until
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+    End Sub
+
+    Public Function GetField(ByVal target As Object, ByVal name As String) As Object
+        Return target.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(target)
+    End Function
+
+    Public Sub SetField(ByVal target As Object, ByVal name As String, ByVal value As Object)
+        target.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).SetValue(target, value)
+    End Sub
+
+    Public Function RegistryValue(ByVal name As String) As Object
+        Return Registry.GetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", name, Nothing)
+    End Function
+End Module
