@@ -114,6 +114,67 @@ Public Module Harness
         End While
     End Sub
 
+    ''' <summary>Presses the button after the given time, from inside a running loop's DoEvents.</summary>
+    Public Sub ClickAfter(ByVal milliseconds As Integer, ByVal button As Button)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = milliseconds}
+        AddHandler t.Tick, Sub()
+                               t.Stop()
+                               t.Dispose()
+                               button.PerformClick()
+                           End Sub
+        t.Start()
+    End Sub
+
+    Public ReadOnly RepoFolder As String = Path.GetFullPath(Path.Combine(BuildFolder, "..", "..", "..", ".."))
+
+    ''' <summary>
+    ''' Starts the sweep board stand-in (stubs/board.py) on a pseudo-terminal of its own, with
+    ''' carriers given as "MHz:dBm" or "MHz:dBm:width". Port is the path to choose in Setup, Log
+    ''' the file that lists every command the board received. Dispose stops it.
+    ''' </summary>
+    Public Class Board
+        Implements IDisposable
+        Public ReadOnly Port As String
+        Public ReadOnly Log As String
+        Private ReadOnly proc As Process
+
+        Public Sub New(ByVal ParamArray carriers() As String)
+            Dim dir = Path.Combine(Path.GetTempPath(), "board-" & Guid.NewGuid.ToString("N"))
+            Directory.CreateDirectory(dir)
+            Port = Path.Combine(dir, "ttyUSB0")
+            Log = Path.Combine(dir, "board.log")
+            Dim args = """" & Path.Combine(RepoFolder, "stubs", "board.py") & """ --port " & Port & " --log " & Log
+            For Each c In carriers
+                args &= " " & c
+            Next
+            Dim psi As New ProcessStartInfo("python3", args) With {.UseShellExecute = False}
+            psi.EnvironmentVariables.Remove("LD_PRELOAD")
+            proc = Process.Start(psi)
+            Dim until = DateTime.Now.AddSeconds(10)
+            While Not File.Exists(Port) AndAlso DateTime.Now < until
+                Thread.Sleep(50)
+            End While
+        End Sub
+
+        ''' <summary>The commands received so far, one a line, without the leading 0x8F.</summary>
+        Public Function Commands() As String()
+            If Not File.Exists(Log) Then Return New String() {}
+            Using r As New FileStream(Log, FileMode.Open, FileAccess.Read, FileShare.ReadWrite), t As New StreamReader(r)
+                Return t.ReadToEnd.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+            End Using
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If Not proc.HasExited Then proc.Kill()
+            proc.WaitForExit()
+        End Sub
+    End Class
+
+    ''' <summary>Starts the program with the board's port stored as the chosen COM port.</summary>
+    Public Function StartWithBoard(ByVal board As Board) As TorveTix.Form1
+        Return StartProgram(Sub(work) Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Port", board.Port))
+    End Function
+
     Public Function GetField(ByVal target As Object, ByVal name As String) As Object
         Return target.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(target)
     End Function
