@@ -4,7 +4,7 @@
 # queue. Arguments are the board's carriers (MHz:dBm or MHz:dBm:width-MHz).
 set -eu
 root=$(cd "$(dirname "$0")" && pwd)
-if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a -s "-screen 0 1600x1000x24" "$0" "$@"; fi
+if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a -s "-screen 0 1600x1000x24" bash "$root/start.sh" "$@"; fi
 dotnet build "$root/src/TorveTix.vbproj" -v q -nologo
 make -s -C "$root/stubs"
 [ $# -gt 0 ] || set -- 433.92:-30 1200:-45:27
