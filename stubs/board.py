@@ -12,7 +12,7 @@ Start and step are in units of --unit Hz (10; 1 for the AD98xx models). Each lev
 from the frequency asked for: a noise floor with a little noise plus the carriers given as
 MHz:dBm or MHz:dBm:width-MHz. Every command received is appended to the --log file.
 """
-import argparse, math, os, random, select, sys, time, tty
+import argparse, math, os, random, select, signal, sys, tty
 
 
 def level_dbm(freq_hz, carriers, floor, rbw_hz):
@@ -48,6 +48,7 @@ def main():
         parts = [float(v) for v in c.split(':')]
         carriers.append((parts[0] * 1e6, parts[1], (parts[2] if len(parts) > 2 else 0) * 1e6))
 
+    signal.signal(signal.SIGTERM, lambda *_: sys.exit(0))
     master, slave = os.openpty()
     tty.setraw(slave)
     if os.path.lexists(a.port):

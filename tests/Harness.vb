@@ -64,14 +64,22 @@ Public Module Harness
         Environment.CurrentDirectory = work
         Registry.CurrentUser.DeleteSubKeyTree("Software\SMA Simple Spectrum", False)
         If prepare IsNot Nothing Then prepare(work)
+        Return Restart()
+    End Function
+
+    ''' <summary>Closes the window and starts the program again in the same working folder and registry.</summary>
+    Public Function Restart() As TorveTix.Form1
+        CloseProgram()
         Dim main As TorveTix.Form1 = Nothing
         OnUi(Sub()
                  main = TorveTix.My.MyProject.Forms.Form1
                  Dim load As EventHandler = CType([Delegate].CreateDelegate(GetType(EventHandler), main, "Form1_Load"), EventHandler)
                  RemoveHandler main.Load, load
-                 main.read_transponder_lists()
-                 SetField(main, "save_trace", CByte(10))
-                 main.load_settings()
+                 AddHandler main.Load, Sub()
+                                           main.read_transponder_lists()
+                                           SetField(main, "save_trace", CByte(10))
+                                           main.load_settings()
+                                       End Sub
                  main.Show()
                  Application.DoEvents()
              End Sub)
@@ -174,6 +182,22 @@ Public Module Harness
     Public Function StartWithBoard(ByVal board As Board) As TorveTix.Form1
         Return StartProgram(Sub(work) Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Port", board.Port))
     End Function
+
+    ''' <summary>Selects the tab page that holds the control, as a person does before using it.</summary>
+    Public Sub ShowTabOf(ByVal control As Control)
+        Dim c As Control = control
+        While c IsNot Nothing
+            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+            c = c.Parent
+        End While
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Clicks a control that has no PerformClick (a check box, a picture box) as a mouse click does.</summary>
+    Public Sub ClickOn(ByVal control As Control)
+        control.GetType.GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
 
     Public Function GetField(ByVal target As Object, ByVal name As String) As Object
         Return target.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(target)
