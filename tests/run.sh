@@ -6,6 +6,7 @@ root=$(cd "$(dirname "$0")/.." && pwd)
 cd "$root"
 dotnet build tests/TorveTix.Tests.vbproj -v q -nologo || exit 1
 [ -f stubs/Makefile ] && make -s -C stubs
+bash stubs/printer.sh
 runner=$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
 export HOME=$(mktemp -d) MONO_IOMAP=all
 log=$(mktemp)
