@@ -1,9 +1,7 @@
 Public Class Form7
-    Inherits System.Windows.Forms.Form
-    Friend WithEvents RadioButton1 As New System.Windows.Forms.RadioButton
-    Friend WithEvents RadioButton2 As New System.Windows.Forms.RadioButton
-    Friend WithEvents RadioButton3 As New System.Windows.Forms.RadioButton
-    Friend WithEvents RadioButton4 As New System.Windows.Forms.RadioButton
-    Friend WithEvents RadioButton5 As New System.Windows.Forms.RadioButton
-    Friend WithEvents RadioButton10 As New System.Windows.Forms.RadioButton
+
+    ' The draw routine reads the chosen trace and separator after the dialog closes.
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        Me.Close()
+    End Sub
 End Class

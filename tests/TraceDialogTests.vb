@@ -1,0 +1,177 @@
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>Jobs 12, 13 and 31 (colours): the Trace group's dialogs Form6, Form7 and Form8.</summary>
+Public Class TraceDialogTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseProgram()
+        ' The dialogs are default instances that outlive the window: start the next test afresh.
+        OnUi(Sub()
+                 TorveTix.My.MyProject.Forms.Form6 = Nothing
+                 TorveTix.My.MyProject.Forms.Form7 = Nothing
+                 TorveTix.My.MyProject.Forms.Form8 = Nothing
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Starts the program with a LIVE sweep of 500 points (a ramp of raw levels, as the board's
+    ''' answer leaves it in d), copies it into memory with the strip under LIVE, lets
+    ''' <paramref name="lower"/> counts off LIVE, sets Form6 through its icon button and turns MATH on.
+    ''' </summary>
+    Private Function MathOnLiveMemory(ByVal lower As Integer, ByVal setForm6 As Action) As TorveTix.Form1
+        Dim f = StartProgram()
+        OnUi(Sub()
+                 Dim d = CType(GetField(f, "d"), Single(,))
+                 SetField(f, "steps", 500)
+                 For i = 0 To 499
+                     d(i * 4, 1) = 200 + i Mod 100
+                 Next
+                 Pump(300)
+                 f.Button93.PerformClick()
+                 Pump(400)
+                 For i = 0 To 499
+                     d(i * 4, 1) -= lower
+                 Next
+                 WhenShown(TorveTix.My.MyProject.Forms.Form6, setForm6)
+                 f.Button91.PerformClick()
+                 f.Button92.PerformClick()
+                 Pump(400)
+             End Sub)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub LiveMinusMemoryDrawsFlatMathTraceAtZeroDbWithCaption()
+        Dim f = MathOnLiveMemory(0, Sub() TorveTix.My.MyProject.Forms.Form6.Button1.PerformClick())
+        OnUi(Sub()
+                 Dim trace6 = CType(GetField(f, "trace6"), Point())
+                 ' 0 dB on the starting scale, 5 dB at row 0 to -90 dB at row 500.
+                 Dim zero As Single = -500 / 95 * (0 - 5)
+                 Assert.Equal(998, trace6(499).X)
+                 Assert.All(trace6, Sub(p) Assert.InRange(p.Y, zero - 1, zero + 1))
+                 Assert.True(TextShown(f, "LIVE - MEM", 10, Color.White, New Point(110, 10), 500))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SwrModeDrawsSwrTraceAndScale()
+        ' LIVE 105 counts (20.1 dB) under the reference: return loss 20 dB is SWR 1.22, drawn 100
+        ' rows per unit up from row 550 on the fine scale.
+        Dim f = MathOnLiveMemory(105, Sub()
+                                          TorveTix.My.MyProject.Forms.Form6.CheckBox1.Checked = True
+                                          TorveTix.My.MyProject.Forms.Form6.Button1.PerformClick()
+                                      End Sub)
+        OnUi(Sub()
+                 Dim trace6 = CType(GetField(f, "trace6"), Point())
+                 Assert.All(trace6, Sub(p) Assert.InRange(p.Y, 550 - 122 - 1, 550 - 122 + 1))
+                 Assert.True(TextShown(f, "SWR Measurement", 10, Color.White, New Point(110, 10), 500))
+                 Assert.True(TextShown(f, "5.00 SWR", 8, Color.Gray, New Point(950, 50)))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExportWithCommaWritesHeaderAndOneRowPerPoint()
+        Dim f = StartProgram()
+        Dim csv = Path.Combine(Environment.CurrentDirectory, "live.csv")
+        OnUi(Sub()
+                 Dim d = CType(GetField(f, "d"), Single(,))
+                 SetField(f, "steps", 500)
+                 d(0, 1) = 200
+                 Dim form7 = TorveTix.My.MyProject.Forms.Form7
+                 WhenShown(form7, Sub()
+                                      form7.RadioButton10.PerformClick()
+                                      form7.Button1.PerformClick()
+                                      WhenDialogShown(Sub(dialog)
+                                                          CType(FileDialogField(dialog, "fileNameComboBox"), ComboBox).Text = csv
+                                                          CType(FileDialogField(dialog, "openSaveButton"), Button).PerformClick()
+                                                      End Sub)
+                                  End Sub)
+                 f.Button99.PerformClick()
+                 Pump(1000)
+             End Sub)
+        Dim lines = File.ReadAllLines(csv)
+        Assert.StartsWith("WELNEFEN Simple Spectrum Analyser - Exported LIVE Trace on ", lines(0))
+        Assert.Equal("Frequency,dBm", lines(1))
+        Assert.Equal(2 + 500, lines.Length)
+        Dim first = lines(2).Split(","c)
+        Assert.Equal(35, Val(first(0)))
+        Assert.InRange(Val(first(1)), 200 * 0.191187 - 87.139634 - 0.2, 200 * 0.191187 - 87.139634 + 0.2)
+        Assert.All(lines.Skip(2), Sub(l) Assert.Equal(2, l.Split(","c).Length))
+    End Sub
+
+    <Fact>
+    Public Sub ColourChosenWithOkIsStoredAndDrawnCancelIsNot()
+        Dim f = StartProgram()
+        Dim navy = Color.FromArgb(0, 0, 90), olive = Color.FromArgb(90, 90, 0)
+        Assert.Equal(Color.FromArgb(0, 192, 0).ToArgb, CInt(RegistryValue("Colour 2")))
+        OnUi(Sub()
+                 Dim form8 = TorveTix.My.MyProject.Forms.Form8
+                 For Each answer In {form8.Button1, form8.Button2}
+                     Dim chosen = If(answer Is form8.Button1, navy, olive)
+                     WhenShown(form8, Sub()
+                                          WhenDialogShown(Sub(dialog)
+                                                              dialog.Color = chosen
+                                                              CType(GetField(dialog, "okButton"), Button).PerformClick()
+                                                          End Sub)
+                                          GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form8.PictureBox1, {EventArgs.Empty})
+                                          answer.PerformClick()
+                                      End Sub)
+                     f.TabControl1.SelectedTab = f.TabPage3
+                     f.Button100.PerformClick()
+                     f.TabControl1.SelectedTab = f.TabPage1
+                     Pump(400)
+                     Assert.Equal(navy.ToArgb, CInt(RegistryValue("Colour 1")))
+                     Assert.Equal(navy.ToArgb, form8.PictureBox1.BackColor.ToArgb)
+                     Assert.Equal(navy.ToArgb, CType(GetField(f, "bmp"), Bitmap).GetPixel(550, 260).ToArgb)
+                 Next
+             End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Whether the spectrum shows the text as drawing it alone on the background, as often as
+    ''' the program does (the captions once per sweep point), gives it.
+    ''' </summary>
+    Private Function TextShown(ByVal f As TorveTix.Form1, ByVal text As String, ByVal size As Single, ByVal colour As Color, ByVal at As Point, Optional ByVal times As Integer = 1) As Boolean
+        Dim bmp = CType(GetField(f, "bmp"), Bitmap)
+        Dim back = TorveTix.My.MyProject.Forms.Form8.PictureBox1.BackColor
+        Dim alone As New Bitmap(bmp.Width, bmp.Height)
+        Using g = Graphics.FromImage(alone)
+            g.Clear(back)
+            For n = 1 To times
+                g.DrawString(text, New Font("Tahoma", size), New SolidBrush(colour), at)
+            Next
+        End Using
+        Dim ink = 0, same = 0
+        For x = at.X To Math.Min(at.X + 200, bmp.Width - 1)
+            For y = at.Y To at.Y + 25
+                If alone.GetPixel(x, y).ToArgb <> back.ToArgb Then
+                    ink += 1
+                    If bmp.GetPixel(x, y).ToArgb = alone.GetPixel(x, y).ToArgb Then same += 1
+                End If
+            Next
+        Next
+        Return ink > 0 AndAlso same >= 0.9 * ink
+    End Function
+
+    ''' <summary>
+    ''' Answers the next colour or file dialog: Mono shows it in a form of its own, whose owner
+    ''' field is the dialog.
+    ''' </summary>
+    Private Sub WhenDialogShown(ByVal action As Action(Of Object))
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               Dim shown = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Visible AndAlso o.GetType.Name = "DialogForm")
+                               If shown Is Nothing Then Exit Sub
+                               t.Stop()
+                               t.Dispose()
+                               action(GetField(shown, "owner"))
+                           End Sub
+        t.Start()
+    End Sub
+
+    Private Function FileDialogField(ByVal dialog As Object, ByVal name As String) As Object
+        Return GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
+    End Function
+End Class
