@@ -94,6 +94,10 @@ Public Module Harness
                      TorveTix.My.MyProject.Forms.Form1.Close()
                      TorveTix.My.MyProject.Forms.Form1 = Nothing
                  End If
+                 ' The dialogs are default instances that outlive the window: the next start gets them afresh.
+                 TorveTix.My.MyProject.Forms.Form6 = Nothing
+                 TorveTix.My.MyProject.Forms.Form7 = Nothing
+                 TorveTix.My.MyProject.Forms.Form8 = Nothing
              End Sub)
     End Sub
 
@@ -199,6 +203,25 @@ Public Module Harness
         Application.DoEvents()
     End Sub
 
+    ''' <summary>
+    ''' Answers the next colour or file dialog: Mono shows it in a form of its own, whose owner
+    ''' field is the dialog.
+    ''' </summary>
+    Public Sub WhenDialogShown(ByVal action As Action(Of Object))
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               Dim shown = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Visible AndAlso o.GetType.Name = "DialogForm")
+                               If shown Is Nothing Then Exit Sub
+                               t.Stop()
+                               t.Dispose()
+                               action(GetField(shown, "owner"))
+                           End Sub
+        t.Start()
+    End Sub
+
+    Public Function FileDialogField(ByVal dialog As Object, ByVal name As String) As Object
+        Return GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
+    End Function
     Public Function GetField(ByVal target As Object, ByVal name As String) As Object
         Return target.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(target)
     End Function

@@ -7,12 +7,6 @@ Public Class TraceDialogTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         CloseProgram()
-        ' The dialogs are default instances that outlive the window: start the next test afresh.
-        OnUi(Sub()
-                 TorveTix.My.MyProject.Forms.Form6 = Nothing
-                 TorveTix.My.MyProject.Forms.Form7 = Nothing
-                 TorveTix.My.MyProject.Forms.Form8 = Nothing
-             End Sub)
     End Sub
 
     ''' <summary>
@@ -155,23 +149,4 @@ Public Class TraceDialogTests
         Return ink > 0 AndAlso same >= 0.9 * ink
     End Function
 
-    ''' <summary>
-    ''' Answers the next colour or file dialog: Mono shows it in a form of its own, whose owner
-    ''' field is the dialog.
-    ''' </summary>
-    Private Sub WhenDialogShown(ByVal action As Action(Of Object))
-        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               Dim shown = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Visible AndAlso o.GetType.Name = "DialogForm")
-                               If shown Is Nothing Then Exit Sub
-                               t.Stop()
-                               t.Dispose()
-                               action(GetField(shown, "owner"))
-                           End Sub
-        t.Start()
-    End Sub
-
-    Private Function FileDialogField(ByVal dialog As Object, ByVal name As String) As Object
-        Return GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
-    End Function
 End Class
