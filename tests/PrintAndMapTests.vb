@@ -57,6 +57,7 @@ Public Class PrintAndMapTests
         Dim pages As PreviewPageInfo() = Nothing, page As Bitmap = Nothing, name As String = ""
         Dim paper As PaperSize = Nothing, margins As Margins = Nothing
         OnUi(Sub()
+                 f.Location = Point.Empty
                  WhenFormOpen(Function(d)
                                   Dim preview = TryCast(d, PrintPreviewDialog)
                                   If preview Is Nothing Then Return False
