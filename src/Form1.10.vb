@@ -10,7 +10,7 @@ Partial Public Class Form1
     ''' span to the full board range and clears the trace buffer. Text that matches no entry keeps
     ''' the previous limits and writes nothing to the registry.
     ''' </summary>
-    Private Sub ComboBox4_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox4.SelectedIndexChanged
+    Private Sub ComboBox4_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBox4.SelectedIndexChanged, ComboBox4.TextChanged
 
         If ComboBox4.Text = "ADF4350 (138MHz-4.4GHz)" Then
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "ADF Version", "ADF4350")
@@ -323,6 +323,16 @@ Partial Public Class Form1
 
         ' The step count changed, so the trace must restart.
         reset_trace = True
+
+    End Sub
+
+    ''' <summary>
+    ''' Power Meter Samples: the RBW its range (TextBox23 to TextBox22) gives, as ComboBox8 does for
+    ''' the spectrum.
+    ''' </summary>
+    Private Sub ComboBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox2.TextChanged
+
+        TextBox61.Text = Replace(Format((Val(TextBox22.Text) - Val(TextBox23.Text)) / Val(ComboBox2.Text), "0.000"), ",", ".")
 
     End Sub
 

@@ -8,6 +8,14 @@ Partial Public Class Form1
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "GPS Port", ComboBox3.Text)
     End Sub
 
+    ''' <summary>
+    ''' A typed port is stored like a chosen one. The designer's "COM1" arrives before the window
+    ''' exists and before load_settings reads the stored port, so that one is not stored.
+    ''' </summary>
+    Private Sub ComboBox3_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox3.TextChanged
+        If Me.Created Then ComboBox3_SelectedIndexChanged(sender, e)
+    End Sub
+
     Private Sub CheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox4.CheckedChanged
         ' The placeholder text means no port is chosen. Setting Checked here re-enters this
         ' handler, and both passes take the Else branch.

@@ -467,4 +467,72 @@ Partial Public Class Form1
 
     End Sub
 
+    ''' <summary>
+    ''' Same steps as Button78_Click, applied to Button88.
+    ''' </summary>
+    Private Sub Button88_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button88.Click
+
+        Dim auxS As String
+        auxS = Button88.Text
+        If CheckBox8.Checked = False Then
+            auxS = Trim(Str(Int(Val(auxS) * 1000)))
+            While Len(auxS) < 7
+                auxS = "0" & auxS
+            End While
+
+            Label23.Text = Mid(auxS, 1, 1)
+            Label22.Text = Mid(auxS, 2, 1)
+            Label21.Text = Mid(auxS, 3, 1)
+            Label13.Text = Mid(auxS, 4, 1)
+            Label14.Text = Mid(auxS, 5, 1)
+            Label15.Text = Mid(auxS, 6, 1)
+            Label16.Text = Mid(auxS, 7, 1)
+        Else
+            Form3.ShowDialog()
+            Dim aux As String
+            aux = Form3.Label1.Text
+            If Not aux = "CANCEL" Then
+                If InStr(aux, " MHz") > 0 Then
+                    auxS = Replace(Format(Val(aux), "0.000"), ",", ".")
+                Else
+                    If InStr(aux, " KHz") > 0 Then
+                        auxS = Replace(Format(Val(aux) / 1000, "0.000"), ",", ".")
+                    Else
+                        If InStr(aux, " Hz") > 0 Then
+                            auxS = Replace(Format(Val(aux) / 1000000, "0.000"), ",", ".")
+                        End If
+                    End If
+                End If
+            End If
+            If Val(auxS) >= min_freq And Val(auxS) <= max_freq Then
+                Button88.Text = auxS & " MHz"
+            End If
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' SAVE under the preset grid: the sixteen captions, which load_settings reads back at start.
+    ''' </summary>
+    Private Sub Button89_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button89.Click
+
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Signal Generator Preset 1", Button73.Text)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Signal Generator Preset 2", Button74.Text)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Signal Generator Preset 3", Button75.Text)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Signal Generator Preset 4", Button76.Text)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Signal Generator Preset 5", Button77.Text)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Signal Generator Preset 6", Button78.Text)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Signal Generator Preset 7", Button79.Text)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Signal Generator Preset 8", Button80.Text)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Signal Generator Preset 9", Button81.Text)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Signal Generator Preset 10", Button82.Text)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Signal Generator Preset 11", Button83.Text)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Signal Generator Preset 12", Button84.Text)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Signal Generator Preset 13", Button85.Text)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Signal Generator Preset 14", Button86.Text)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Signal Generator Preset 15", Button87.Text)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Signal Generator Preset 16", Button88.Text)
+
+    End Sub
+
 End Class

@@ -406,6 +406,28 @@ Partial Public Class Form1
         Form3.Button15.Visible = False
     End Sub
 
+    ''' <summary>
+    ''' Min. Bandwidth of the transponder recognition in MHz; without the sign key it is never
+    ''' negative.
+    ''' </summary>
+    Private Sub TextBox76_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox76.MouseClick
+        Form3.ShowDialog()
+        Dim f As String = Form3.Label1.Text
+        If f <> "CANCEL" Then
+            If InStr(f, " MHz") > 0 Then
+                TextBox76.Text = Trim(Str(Val(f)))
+            Else
+                If InStr(f, " KHz") > 0 Then
+                    TextBox76.Text = Trim(Str(Val(f) / 1000.0))
+                Else
+                    If InStr(f, " Hz") > 0 Then
+                        TextBox76.Text = Trim(Str(Val(f) / 1000000.0))
+                    End If
+                End If
+            End If
+        End If
+    End Sub
+
     Private Sub Button91_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button91.Click
         Form6.ShowDialog()
     End Sub

@@ -231,6 +231,31 @@ Partial Public Class Form1
 
     End Sub
 
+    ''' <summary>
+    ''' Treshold % of the transponder recognition, taken within 0 to 100 like TextBox83.
+    ''' </summary>
+    Private Sub TextBox75_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles TextBox75.MouseClick
+
+        My.Forms.Form5.ShowDialog()
+
+        Dim s As String
+        s = My.Forms.Form5.Label1.Text
+
+        If s <> "CANCEL" And (Val(s) >= 0) And (Val(s) <= 100) Then TextBox75.Text = s
+
+    End Sub
+
+    ''' <summary>
+    ''' The minimum symbol rates for C and Ku. Their SAVE button (Button72) checks the range.
+    ''' </summary>
+    Private Sub TextBox77_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles TextBox77.MouseClick, TextBox78.MouseClick
+
+        My.Forms.Form5.ShowDialog()
+
+        If My.Forms.Form5.Label1.Text <> "CANCEL" Then CType(sender, TextBox).Text = My.Forms.Form5.Label1.Text
+
+    End Sub
+
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
