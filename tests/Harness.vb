@@ -65,14 +65,22 @@ Public Module Harness
         Environment.CurrentDirectory = work
         If Not keepRegistry Then Registry.CurrentUser.DeleteSubKeyTree("Software\SMA Simple Spectrum", False)
         If prepare IsNot Nothing Then prepare(work)
+        Return Restart()
+    End Function
+
+    ''' <summary>Closes the window and starts the program again in the same working folder and registry.</summary>
+    Public Function Restart() As TorveTix.Form1
+        CloseProgram()
         Dim main As TorveTix.Form1 = Nothing
         OnUi(Sub()
                  main = TorveTix.My.MyProject.Forms.Form1
                  Dim load As EventHandler = CType([Delegate].CreateDelegate(GetType(EventHandler), main, "Form1_Load"), EventHandler)
                  RemoveHandler main.Load, load
-                 main.read_transponder_lists()
-                 SetField(main, "save_trace", CByte(10))
-                 main.load_settings()
+                 AddHandler main.Load, Sub()
+                                           main.read_transponder_lists()
+                                           SetField(main, "save_trace", CByte(10))
+                                           main.load_settings()
+                                       End Sub
                  main.Show()
                  Application.DoEvents()
              End Sub)
@@ -113,6 +121,83 @@ Public Module Harness
             Application.DoEvents()
             Thread.Sleep(10)
         End While
+    End Sub
+
+    ''' <summary>Presses the button after the given time, from inside a running loop's DoEvents.</summary>
+    Public Sub ClickAfter(ByVal milliseconds As Integer, ByVal button As Button)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = milliseconds}
+        AddHandler t.Tick, Sub()
+                               t.Stop()
+                               t.Dispose()
+                               button.PerformClick()
+                           End Sub
+        t.Start()
+    End Sub
+
+    Public ReadOnly RepoFolder As String = Path.GetFullPath(Path.Combine(BuildFolder, "..", "..", "..", ".."))
+
+    ''' <summary>
+    ''' Starts the sweep board stand-in (stubs/board.py) on a pseudo-terminal of its own, with
+    ''' carriers given as "MHz:dBm" or "MHz:dBm:width". Port is the path to choose in Setup, Log
+    ''' the file that lists every command the board received. Dispose stops it.
+    ''' </summary>
+    Public Class Board
+        Implements IDisposable
+        Public ReadOnly Port As String
+        Public ReadOnly Log As String
+        Private ReadOnly proc As Process
+
+        Public Sub New(ByVal ParamArray carriers() As String)
+            Dim dir = Path.Combine(Path.GetTempPath(), "board-" & Guid.NewGuid.ToString("N"))
+            Directory.CreateDirectory(dir)
+            Port = Path.Combine(dir, "ttyUSB0")
+            Log = Path.Combine(dir, "board.log")
+            Dim args = """" & Path.Combine(RepoFolder, "stubs", "board.py") & """ --port " & Port & " --log " & Log
+            For Each c In carriers
+                args &= " " & c
+            Next
+            Dim psi As New ProcessStartInfo("python3", args) With {.UseShellExecute = False}
+            psi.EnvironmentVariables.Remove("LD_PRELOAD")
+            proc = Process.Start(psi)
+            Dim until = DateTime.Now.AddSeconds(10)
+            While Not File.Exists(Port) AndAlso DateTime.Now < until
+                Thread.Sleep(50)
+            End While
+        End Sub
+
+        ''' <summary>The commands received so far, one a line, without the leading 0x8F.</summary>
+        Public Function Commands() As String()
+            If Not File.Exists(Log) Then Return New String() {}
+            Using r As New FileStream(Log, FileMode.Open, FileAccess.Read, FileShare.ReadWrite), t As New StreamReader(r)
+                Return t.ReadToEnd.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+            End Using
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If Not proc.HasExited Then proc.Kill()
+            proc.WaitForExit()
+        End Sub
+    End Class
+
+    ''' <summary>Starts the program with the board's port stored as the chosen COM port.</summary>
+    Public Function StartWithBoard(ByVal board As Board) As TorveTix.Form1
+        Return StartProgram(Sub(work) Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Port", board.Port))
+    End Function
+
+    ''' <summary>Selects the tab page that holds the control, as a person does before using it.</summary>
+    Public Sub ShowTabOf(ByVal control As Control)
+        Dim c As Control = control
+        While c IsNot Nothing
+            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+            c = c.Parent
+        End While
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Clicks a control that has no PerformClick (a check box, a picture box) as a mouse click does.</summary>
+    Public Sub ClickOn(ByVal control As Control)
+        control.GetType.GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+        Application.DoEvents()
     End Sub
 
     Public Function GetField(ByVal target As Object, ByVal name As String) As Object
