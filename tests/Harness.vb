@@ -45,10 +45,9 @@ Public Module Harness
     ''' <summary>
     ''' A fresh working folder holding the program's data files, the program's registry key
     ''' removed, then Form1 created, Form1_Load's part behind the activation check run and the
-    ''' window shown. Form1_Load itself stays unhooked, so the check is never passed. With
-    ''' keepRegistry the stored settings stay, as at a restart.
+    ''' window shown. Form1_Load itself stays unhooked, so the check is never passed.
     ''' </summary>
-    Public Function StartProgram(Optional ByVal prepare As Action(Of String) = Nothing, Optional ByVal keepRegistry As Boolean = False) As TorveTix.Form1
+    Public Function StartProgram(Optional ByVal prepare As Action(Of String) = Nothing) As TorveTix.Form1
         CloseProgram()
         Dim work As String = Path.Combine(Path.GetTempPath(), "torvetix-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(work)
@@ -63,7 +62,7 @@ Public Module Harness
             File.Copy(f, Path.Combine(lists, Path.GetFileName(f)), True)
         Next
         Environment.CurrentDirectory = work
-        If Not keepRegistry Then Registry.CurrentUser.DeleteSubKeyTree("Software\SMA Simple Spectrum", False)
+        Registry.CurrentUser.DeleteSubKeyTree("Software\SMA Simple Spectrum", False)
         If prepare IsNot Nothing Then prepare(work)
         Return Restart()
     End Function

@@ -41,14 +41,6 @@ Public Class KeypadTests
         GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
     End Sub
 
-    ''' <summary>Brings the tab holding the control to the front, so its buttons take clicks.</summary>
-    Private Shared Sub ShowTabOf(ByVal control As Control)
-        While Not TypeOf control Is TabPage
-            control = control.Parent
-        End While
-        CType(control.Parent, TabControl).SelectedTab = CType(control, TabPage)
-    End Sub
-
     <Fact>
     Public Sub KeypadSetsStartAndSpanAndAbandonedEntriesChangeNothing()
         Dim f = StartProgram()
@@ -102,8 +94,7 @@ Public Class KeypadTests
                  Assert.Equal("433.920 MHz", f.Button88.Text)
                  f.Button89.PerformClick()
              End Sub)
-        CloseProgram()
-        f = StartProgram(keepRegistry:=True)
+        f = Restart()
         OnUi(Sub()
                  Assert.Equal("433.920 MHz", f.Button88.Text)
                  ShowTabOf(f.Button88)
