@@ -80,6 +80,10 @@ Public Module Harness
                                            SetField(main, "save_trace", CByte(10))
                                            main.load_settings()
                                        End Sub
+                 ' Mono places each new window further down and right; one start of the program
+                 ' stands at the first place (a window position stored in the .ini still wins).
+                 main.StartPosition = FormStartPosition.Manual
+                 main.Location = Point.Empty
                  main.Show()
                  Application.DoEvents()
              End Sub)
