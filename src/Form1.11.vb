@@ -228,10 +228,10 @@ Partial Public Class Form1
                 ' Each sweep is (steps * 4) - 3 reading lines, 397 for 100 steps, followed by
                 ' three text lines.
                 For j = 0 To (steps * 4) - 4
-                    d(j, 1) = Val(sr.ReadLine) : If d(j, 1) > auto_dbmax Then auto_dbmax = d(j, 1)
-                    If d(j, 1) < auto_dbmin Then auto_dbmin = d(j, 1)
-                    If d(j, 1) < d(j, 2) Then d(j, 2) = d(j, 1)
-                    If d(j, 1) > d(j, 3) Then d(j, 3) = d(j, 1)
+                    d(j, 1) = Val(sr.ReadLine) : If j Mod 2 = 1 AndAlso d(j - 1, 1) + d(j, 1) * 256 > auto_dbmax Then auto_dbmax = d(j - 1, 1) + d(j, 1) * 256
+                    If j Mod 2 = 1 AndAlso d(j - 1, 1) + d(j, 1) * 256 < auto_dbmin Then auto_dbmin = d(j - 1, 1) + d(j, 1) * 256
+                    If j Mod 2 = 1 AndAlso d(j - 1, 1) + d(j, 1) * 256 < d(j - 1, 2) + d(j, 2) * 256 Then d(j - 1, 2) = d(j - 1, 1) : d(j, 2) = d(j, 1)
+                    If j Mod 2 = 1 AndAlso d(j - 1, 1) + d(j, 1) * 256 > d(j - 1, 3) + d(j, 3) * 256 Then d(j - 1, 3) = d(j - 1, 1) : d(j, 3) = d(j, 1)
                     If avg = 1 Then d(j, 4) = d(j, 1) Else d(j, 4) = (d(j, 4) * avg + d(j, 1)) / (avg + 1)
                     w(j, wx) = d(j, trace)
                     ' Yielding on each reading keeps the window responsive and lets Stop be seen.
@@ -269,9 +269,9 @@ Partial Public Class Form1
                 avev = 0 : ayb1 = 9999 : maxmax = -9999
                 Dim xb As Integer
                 For xb = 0 To (steps * 4) - 4 Step 4          'take 1 sample every 4 samples to save cpu usage
-                    avev = avev + d(xb, 1)
-                    If d(xb, 1) < ayb1 Then ayb1 = d(xb, 1)
-                    If d(xb, 1) > maxmax Then maxmax = d(xb, 1)
+                    avev = avev + d(xb, 1) + d(xb + 1, 1) * 256
+                    If d(xb, 1) + d(xb + 1, 1) * 256 < ayb1 Then ayb1 = d(xb, 1) + d(xb + 1, 1) * 256
+                    If d(xb, 1) + d(xb + 1, 1) * 256 > maxmax Then maxmax = d(xb, 1) + d(xb + 1, 1) * 256
                 Next
                 ' xb ends one step past the last sample, so xb / 4 is the number of samples taken:
                 ' with 100 steps it runs 0 to 396, leaves the loop at 400, and divides by 100.
@@ -328,8 +328,8 @@ Partial Public Class Form1
             k = gpsdata.Split(",")
             ' Latitude arrives as ddmm.mmmm: two degree digits, then minutes divided by 60 for the
             ' fraction. Longitude uses three degree digits.
-            gps_data(0, 0) = Trim(Mid(k(2), 1, 2) + "." + Mid(Str(Val(Mid(k(2), 3)) / 60), 4))
-            gps_data(0, 1) = Trim(Mid(k(4), 1, 3) + "." + Mid(Str(Val(Mid(k(4), 4)) / 60), 4))
+            gps_data(0, 0) = Trim(Str(Val(Mid(k(2), 1, 2)) + Val(Mid(k(2), 3)) / 60))
+            gps_data(0, 1) = Trim(Str(Val(Mid(k(4), 1, 3)) + Val(Mid(k(4), 4)) / 60))
             If k(3) = "S" Then gps_data(0, 0) = "-" + gps_data(0, 0)
             If k(5) = "W" Then gps_data(0, 1) = "-" + gps_data(0, 1)
         End If

@@ -390,7 +390,7 @@ Partial Public Class Form1
             End If
             ' The preset is only replaced when it lies within min_freq to max_freq, both in MHz.
             If Val(qrg) >= min_freq And Val(qrg) <= max_freq Then
-                Button73.Text = qrg & " MHz"
+                Button73.Text = Replace(qrg, " MHz", "") & " MHz"
             End If
         End If
     End Sub
@@ -423,7 +423,7 @@ Partial Public Class Form1
                 End If
             End If
             If Val(qrg) >= min_freq And Val(qrg) <= max_freq Then
-                Button74.Text = qrg & " MHz"
+                Button74.Text = Replace(qrg, " MHz", "") & " MHz"
             End If
         End If
     End Sub
@@ -456,7 +456,7 @@ Partial Public Class Form1
                 End If
             End If
             If Val(qrg) >= min_freq And Val(qrg) <= max_freq Then
-                Button75.Text = qrg & " MHz"
+                Button75.Text = Replace(qrg, " MHz", "") & " MHz"
             End If
         End If
     End Sub
@@ -489,7 +489,7 @@ Partial Public Class Form1
                 End If
             End If
             If Val(qrg) >= min_freq And Val(qrg) <= max_freq Then
-                Button76.Text = qrg & " MHz"
+                Button76.Text = Replace(qrg, " MHz", "") & " MHz"
             End If
         End If
     End Sub
@@ -522,7 +522,7 @@ Partial Public Class Form1
                 End If
             End If
             If Val(qrg) >= min_freq And Val(qrg) <= max_freq Then
-                Button77.Text = qrg & " MHz"
+                Button77.Text = Replace(qrg, " MHz", "") & " MHz"
             End If
         End If
     End Sub

@@ -65,7 +65,7 @@ Partial Public Class Form1
             ' Both bounds are inclusive and compared in MHz. Storing the number first with " MHz"
             ' after it keeps the text in the form the tuning branch parses.
             If Val(auxS) >= min_freq And Val(auxS) <= max_freq Then
-                Button78.Text = auxS & " MHz"
+                Button78.Text = Replace(auxS, " MHz", "") & " MHz"
             End If
         End If
 
@@ -109,7 +109,7 @@ Partial Public Class Form1
                 End If
             End If
             If Val(auxS) >= min_freq And Val(auxS) <= max_freq Then
-                Button79.Text = auxS & " MHz"
+                Button79.Text = Replace(auxS, " MHz", "") & " MHz"
             End If
         End If
 
@@ -153,7 +153,7 @@ Partial Public Class Form1
                 End If
             End If
             If Val(auxS) >= min_freq And Val(auxS) <= max_freq Then
-                Button80.Text = auxS & " MHz"
+                Button80.Text = Replace(auxS, " MHz", "") & " MHz"
             End If
         End If
 
@@ -197,7 +197,7 @@ Partial Public Class Form1
                 End If
             End If
             If Val(auxS) >= min_freq And Val(auxS) <= max_freq Then
-                Button81.Text = auxS & " MHz"
+                Button81.Text = Replace(auxS, " MHz", "") & " MHz"
             End If
         End If
 
@@ -241,7 +241,7 @@ Partial Public Class Form1
                 End If
             End If
             If Val(auxS) >= min_freq And Val(auxS) <= max_freq Then
-                Button82.Text = auxS & " MHz"
+                Button82.Text = Replace(auxS, " MHz", "") & " MHz"
             End If
         End If
 
@@ -285,7 +285,7 @@ Partial Public Class Form1
                 End If
             End If
             If Val(auxS) >= min_freq And Val(auxS) <= max_freq Then
-                Button83.Text = auxS & " MHz"
+                Button83.Text = Replace(auxS, " MHz", "") & " MHz"
             End If
         End If
 
@@ -329,7 +329,7 @@ Partial Public Class Form1
                 End If
             End If
             If Val(auxS) >= min_freq And Val(auxS) <= max_freq Then
-                Button84.Text = auxS & " MHz"
+                Button84.Text = Replace(auxS, " MHz", "") & " MHz"
             End If
         End If
 
@@ -373,7 +373,7 @@ Partial Public Class Form1
                 End If
             End If
             If Val(auxS) >= min_freq And Val(auxS) <= max_freq Then
-                Button85.Text = auxS & " MHz"
+                Button85.Text = Replace(auxS, " MHz", "") & " MHz"
             End If
         End If
 
@@ -417,7 +417,7 @@ Partial Public Class Form1
                 End If
             End If
             If Val(auxS) >= min_freq And Val(auxS) <= max_freq Then
-                Button86.Text = auxS & " MHz"
+                Button86.Text = Replace(auxS, " MHz", "") & " MHz"
             End If
         End If
 
@@ -461,7 +461,7 @@ Partial Public Class Form1
                 End If
             End If
             If Val(auxS) >= min_freq And Val(auxS) <= max_freq Then
-                Button87.Text = auxS & " MHz"
+                Button87.Text = Replace(auxS, " MHz", "") & " MHz"
             End If
         End If
 

@@ -131,7 +131,7 @@ Partial Public Class Form1
             OpenComPort()
             ' Only the first byte of cmd is written, with a count of 1.
             mySerialPort.Write(cmd, 0, 1)
-            mySerialPort.Write(cmd2)
+            mySerialPort.Write("f" & cmd2)
             CloseComPort()
             ' Button107 is now disabled, so this call also sends the "f"-prefixed tuning command.
             update_harmonics_preview()
@@ -253,8 +253,7 @@ Partial Public Class Form1
         grafico4.DrawString("5", New Font("Tahoma", 10), pinkbrush, New Point(freq * 5, 10))
 
         PictureBox10.Image = bmp4
-        ' Generator running: resend the same padded frequency as Button107, here prefixed with
-        ' "f".
+        ' Generator running: resend the same "f"-prefixed, padded frequency as Button107.
         If Button107.Enabled = 0 Then
             Dim cmd() As Byte = {143, 120}
             Dim cmd2 As String
@@ -336,7 +335,7 @@ Partial Public Class Form1
         Dim csvline As String
         writer.WriteLine(error_map_size_y)
         writer.WriteLine(errormapyvalue)
-        For x = 0 To error_map_size
+        For x = 0 To error_map_size - 1
             csvline = Trim(Str(error_map_data(x, 0)))
             For y = 1 To error_map_size_y
                 csvline = csvline & "," & Trim(Str(error_map_data(x, y)))
@@ -358,7 +357,7 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub read_error_map()
         If System.IO.File.Exists("error_map.csv") Then
-            Dim errormapreader As New System.IO.StreamReader("error_Map.csv")
+            Dim errormapreader As New System.IO.StreamReader("error_map.csv")
             Dim str As String
 
             error_map_size = 0

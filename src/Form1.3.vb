@@ -413,7 +413,7 @@ Partial Public Class Form1
                     trace7(ti, 2) = (d(i, 4) + d(i + 1, 4) * 256) * 0.191187 - 87.139634
                 ElseIf save_trace = 6 Then 'save the math trace
                     trace7(ti, 1) = x
-                    trace7(ti, 2) = trace6(ti).Y
+                    trace7(ti, 2) = trace6(ti).Y / mult + dbmax
                 End If
 
                 'draw reference level 
@@ -502,12 +502,12 @@ Partial Public Class Form1
                         If Not Val(TextBox7.Text) = 0 Then
                             ' Replace forces a dot decimal separator whatever the locale. When
                             ' TextBox7 is non-zero it is added to the frequency.
-                            ListBox2.Items.Add(DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format(d(i, 1) * 0.191187 - 87.139634, ".0") & " dBm")
-                            alarm_type = DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format(d(i, 1) * 0.191187 - 87.139634, ".0") & " dBm"
+                            ListBox2.Items.Add(DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm")
+                            alarm_type = DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
                             alarm = True
                         Else
-                            ListBox2.Items.Add(DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(((x * ((stop_freq - start_freq) / 1000)) + start_freq), "00000.000"), ",", ".") & " MHz - " & Format(d(i, 1) * 0.191187 - 87.139634, ".0") & " dBm")
-                            alarm_type = DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format(d(i, 1) * 0.191187 - 87.139634, ".0") & " dBm"
+                            ListBox2.Items.Add(DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(((x * ((stop_freq - start_freq) / 1000)) + start_freq), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm")
+                            alarm_type = DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
                             alarm = True
                         End If
                         ListBox2.SelectedIndex = ListBox2.Items.Count - 1
@@ -515,12 +515,12 @@ Partial Public Class Form1
                         Label85.BackColor = Color.Red
                         Label85.Text = "ALARM: MIN"
                         If Not Val(TextBox7.Text) = 0 Then
-                            ListBox2.Items.Add(DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format(d(i, 1) * 0.191187 - 87.139634, ".0") & " dBm")
-                            alarm_type = DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format(d(i, 1) * 0.191187 - 87.139634, ".0") & " dBm"
+                            ListBox2.Items.Add(DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm")
+                            alarm_type = DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
                             alarm = True
                         Else
-                            ListBox2.Items.Add(DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(((x * ((stop_freq - start_freq) / 1000)) + start_freq), "00000.000"), ",", ".") & " MHz - " & Format(d(i, 1) * 0.191187 - 87.139634, ".0") & " dBm")
-                            alarm_type = DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format(d(i, 1) * 0.191187 - 87.139634, ".0") & " dBm"
+                            ListBox2.Items.Add(DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(((x * ((stop_freq - start_freq) / 1000)) + start_freq), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm")
+                            alarm_type = DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
                             alarm = True
                         End If
                         ListBox2.SelectedIndex = ListBox2.Items.Count - 1

@@ -296,7 +296,7 @@ Partial Public Class Form1
                         ' A marker matches the point whose column lies within half a step of it.
                         ' With steps = 500 a step is 2 px, so the tolerance is 1 px.
                         If 1000 - swr_marker(k) > 0 And Math.Abs(swr_marker(k) - (1000 - x)) <= 1000 / steps / 2 Then
-                            swr_marker(k) = x
+                            swr_marker(k) = 1000 - x
                             grafico.DrawString(Format(Math.Abs(Val(TextBox7.Text)) - (Val(TextBox1.Text) + x * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000), "0.000") & " MHz", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 30))
                             grafico.DrawString(Format(trace6(n).Y / scaley + dbmax, "0.0") & " dB", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 20))
                             grafico.DrawArc(cor_vermelho, 1000 - x - 4, trace6(n).Y - 4, 8, 8, 0, 360)
@@ -356,7 +356,7 @@ Partial Public Class Form1
                     'MARKER SWR MEASUREMENT
                     For k = 0 To 9
                         If swr_marker(k) > 0 And Math.Abs(swr_marker(k) - (1000 - x)) <= 1000 / steps / 2 Then
-                            swr_marker(k) = x
+                            swr_marker(k) = 1000 - x
                             If Form6.CheckBox2.Checked = True Then
                                 grafico.DrawString(Format(Val(TextBox1.Text) + (1000 - x) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000, "0.000") & " MHz", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 30))
                                 If Form6.RadioButton20.Checked = True Then
@@ -438,7 +438,7 @@ Partial Public Class Form1
                             Else
                                 If save_trace = 6 Then
                                     trace7(n, 1) = 1000 - x
-                                    trace7(n, 2) = trace6(n).Y
+                                    trace7(n, 2) = trace6(n).Y / scaley + dbmax
                                 End If
                             End If
                         End If
@@ -510,11 +510,11 @@ Partial Public Class Form1
                                 ' otherwise.
                                 If satellite_found = True Then
 
-                                    grafico.DrawLine(cor_laranja, 1000 - transponder(trans_count), 0, transponder(trans_count), max * scaley)
-                                    grafico.DrawString(Format(Val(TextBox1.Text) + Val(TextBox7.Text) + transponder(trans_count) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000, "0.000") & " MHz", New Font("Tahoma", 8), Brushes.LightGreen, New Point(transponder(trans_count), 5), stringFormat)
+                                    grafico.DrawLine(cor_laranja, 1000 - transponder(trans_count), 0, 1000 - transponder(trans_count), max * scaley)
+                                    grafico.DrawString(Format(Val(TextBox1.Text) + Val(TextBox7.Text) + transponder(trans_count) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000, "0.000") & " MHz", New Font("Tahoma", 8), Brushes.LightGreen, New Point(1000 - transponder(trans_count), 5), stringFormat)
                                 Else
-                                    grafico.DrawLine(cor_laranja, 1000 - transponder(trans_count), 0, transponder(trans_count), max * scaley)
-                                    grafico.DrawString(Format(Val(TextBox1.Text) + Val(TextBox7.Text) + transponder(trans_count) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000, "0.000") & " MHz", New Font("Tahoma", 8), Brushes.Red, New Point(transponder(trans_count), 5), stringFormat)
+                                    grafico.DrawLine(cor_laranja, 1000 - transponder(trans_count), 0, 1000 - transponder(trans_count), max * scaley)
+                                    grafico.DrawString(Format(Val(TextBox1.Text) + Val(TextBox7.Text) + transponder(trans_count) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000, "0.000") & " MHz", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - transponder(trans_count), 5), stringFormat)
                                 End If
                                 trans_count = trans_count + 1
                             End If
@@ -542,12 +542,12 @@ Partial Public Class Form1
                             ' Replace forces a dot as the decimal separator, whatever the culture
                             ' Format uses. Every point out of limits adds one list entry per
                             ' frame.
-                            ListBox2.Items.Add(DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format(d(i, 1) * 0.191187 - 87.139634, ".0") & " dBm")
-                            tresh_minmax = DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format(d(i, 1) * 0.191187 - 87.139634, ".0") & " dBm"
+                            ListBox2.Items.Add(DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm")
+                            tresh_minmax = DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
                             alarm = True
                         Else
-                            ListBox2.Items.Add(DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format((x * ((freq2 - freq1) / 1000) + freq1), "00000.000"), ",", ".") & " MHz - " & Format(d(i, 1) * 0.191187 - 87.139634, ".0") & " dBm")
-                            tresh_minmax = DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format(d(i, 1) * 0.191187 - 87.139634, ".0") & " dBm"
+                            ListBox2.Items.Add(DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format((x * ((freq2 - freq1) / 1000) + freq1), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm")
+                            tresh_minmax = DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
                             alarm = True
                         End If
 
@@ -558,12 +558,12 @@ Partial Public Class Form1
                             Label85.Text = "ALARM: MIN"
                             If Val(TextBox7.Text) <> 0 Then
 
-                                ListBox2.Items.Add(DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format(d(i, 1) * 0.191187 - 87.139634, ".0") & " dBm")
-                                tresh_minmax = DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format(d(i, 1) * 0.191187 - 87.139634, ".0") & " dBm"
+                                ListBox2.Items.Add(DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm")
+                                tresh_minmax = DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
                                 alarm = True
                             Else
-                                ListBox2.Items.Add(DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format((x * ((freq2 - freq1) / 1000) + freq1), "00000.000"), ",", ".") & " MHz - " & Format(d(i, 1) * 0.191187 - 87.139634, ".0") & " dBm")
-                                tresh_minmax = DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format(d(i, 1) * 0.191187 - 87.139634, ".0") & " dBm"
+                                ListBox2.Items.Add(DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format((x * ((freq2 - freq1) / 1000) + freq1), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm")
+                                tresh_minmax = DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
                                 alarm = True
                             End If
 
