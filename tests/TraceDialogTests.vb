@@ -102,15 +102,15 @@ Public Class TraceDialogTests
         Assert.Equal(Color.FromArgb(0, 192, 0).ToArgb, CInt(RegistryValue("Colour 2")))
         OnUi(Sub()
                  Dim form8 = TorveTix.My.MyProject.Forms.Form8
-                 For Each answer In {form8.Button1, form8.Button2}
-                     Dim chosen = If(answer Is form8.Button1, navy, olive)
+                 For Each closer In {form8.Button1, form8.Button2}
+                     Dim chosen = If(closer Is form8.Button1, navy, olive)
                      WhenShown(form8, Sub()
                                           WhenDialogShown(Sub(dialog)
                                                               dialog.Color = chosen
                                                               CType(GetField(dialog, "okButton"), Button).PerformClick()
                                                           End Sub)
-                                          GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form8.PictureBox1, {EventArgs.Empty})
-                                          answer.PerformClick()
+                                          ClickOn(form8.PictureBox1)
+                                          closer.PerformClick()
                                       End Sub)
                      f.TabControl1.SelectedTab = f.TabPage3
                      f.Button100.PerformClick()
