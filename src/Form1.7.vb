@@ -282,7 +282,7 @@ Partial Public Class Form1
                                 c = c - Val(TextBox90.Text)
                                 c = (c + 87.139634) / 0.191187
 
-                                d(dummy - 1, 1) = c Mod 256
+                                d(dummy - 1, 1) = c - Int(c / 256) * 256
                                 d(dummy, 1) = Int(c / 256)
 
                             End If
@@ -610,7 +610,7 @@ Partial Public Class Form1
 
                         For t = 0 To 9
                             grafico.DrawLine(myPen1, 100 * t, 0, 100 * t, 500)
-                            grafico.DrawString(Str(Int(sw0.ElapsedMilliseconds / (10 - t))) & "ms", New Font("Tahoma", 12), Brushes.DarkGray, New Point(100 * (t + 1) - 2, 480))
+                            grafico.DrawString(Str(Int(sw0.ElapsedMilliseconds * (t + 1) / 10)) & "ms", New Font("Tahoma", 12), Brushes.DarkGray, New Point(100 * (t + 1) - 2, 480))
 
                         Next
 

@@ -1,13 +1,17 @@
 /* Stand-in for a real serial adapter's driver: an LD_PRELOAD library that lets Mono's SerialPort
  * open a pseudo-terminal. The serial ioctls a pty does not know (custom baud rate through
  * TIOCGSERIAL/TIOCSSERIAL, modem lines through TIOCMGET/TIOCMSET/TIOCMBIS/TIOCMBIC) are answered
- * with success on a terminal; every other call, and every call that succeeds, passes through. */
+ * with success on a terminal; every other call, and every call that succeeds, passes through.
+ * Closing a pty's terminal end drops its unread input, as a real serial driver does on close. */
 #define _GNU_SOURCE
 #include <dlfcn.h>
 #include <errno.h>
 #include <stdarg.h>
 #include <string.h>
 #include <sys/ioctl.h>
+#include <sys/stat.h>
+#include <sys/sysmacros.h>
+#include <termios.h>
 #include <linux/serial.h>
 #include <unistd.h>
 
@@ -48,4 +52,17 @@ int ioctl(int fd, unsigned long request, ...)
     }
     errno = saved;
     return rc;
+}
+
+int close(int fd)
+{
+    static int (*real_close)(int);
+    struct stat st;
+
+    if (!real_close)
+        real_close = (int (*)(int))dlsym(RTLD_NEXT, "close");
+    /* Unix98 pty terminal ends have majors 136 to 143. */
+    if (fstat(fd, &st) == 0 && S_ISCHR(st.st_mode) && major(st.st_rdev) >= 136 && major(st.st_rdev) <= 143)
+        tcflush(fd, TCIFLUSH);
+    return real_close(fd);
 }

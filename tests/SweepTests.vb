@@ -1,3 +1,5 @@
+Imports TorveTix.My.MyProject
+
 Public Class SweepTests
     Implements IDisposable
 
@@ -8,17 +10,91 @@ Public Class SweepTests
         board.Dispose()
     End Sub
 
+    ' 430-440 MHz over 500 points: the carrier is point 196, drawn at column 392; -30 dBm on the
+    ' 5..-90 dB scale is row 184.
     <Fact>
-    Public Sub LiveSweepShowsTheCarrierFromTheBoardsAnswer()
+    Public Sub LiveSweepShowsTheCarrierFromTheBoardsAnswerAndAttenuationLowersIt()
         Dim f = StartWithBoard(board)
         OnUi(Sub()
                  f.TextBox1.Text = "430"
                  f.TextBox2.Text = "440"
-                 ClickAfter(1500, f.Button1)
-                 f.Button1.PerformClick()
+                 Sweep(f, 1500)
                  Assert.Equal("START", f.Button1.Text)
+                 Assert.InRange(Val(f.TextBox65.Text), -83, -78)
                  Assert.InRange(Val(f.TextBox66.Text), -32, -28)
+                 Assert.InRange(Val(f.TextBox67.Text), -81, -78)
+                 For Each name In {"trace1", "trace2", "trace3", "trace4"}
+                     Dim points = CType(GetField(f, name), Point())
+                     Dim peak = points.OrderBy(Function(p) p.Y).First
+                     Assert.InRange(peak.X, 390, 394)
+                     Assert.InRange(peak.Y, 178, 190)
+                 Next
+                 Dim live = RowsIn(Picture(f.PictureBox1), 392, Forms.Form8.PictureBox2.BackColor)
+                 Assert.InRange(live.Min, 178, 190)
+                 Dim waterfall = CType(f.PictureBox2.Image, Bitmap)
+                 Assert.True(waterfall.GetPixel(392, 0).R > 200 AndAlso waterfall.GetPixel(100, 0).B > waterfall.GetPixel(100, 0).R)
+
+                 f.TabControl1.SelectedTab = f.TabPage10
+                 f.TextBox90.Text = "10"
+                 f.Button111.PerformClick()
+                 f.TabControl1.SelectedTab = f.TabPage1
+                 Assert.Equal("10", RegistryValue("Attenuation"))
+                 Sweep(f, 800)
+                 Assert.InRange(Val(f.TextBox66.Text), -42, -38)
+                 Assert.InRange(Val(f.TextBox65.Text), -93, -88)
+                 Assert.InRange(Val(f.TextBox67.Text), -91, -88)
              End Sub)
-        Assert.Contains(board.Commands, Function(c) c.StartsWith("x043000000"))
+        Assert.Equal("x043000000000020000500", board.Commands.First)
+    End Sub
+
+    <Fact>
+    Public Sub ZeroSpanDrawsTheLevelAtTheCentreFromRepeatedReadings()
+        Dim f = StartWithBoard(board)
+        OnUi(Sub()
+                 f.TextBox25.Text = "433.92"
+                 f.TextBox26.Text = "0"
+                 Sweep(f, 1000)
+                 ' This view scales by whole pixels per dB: -5 here, so -30 dBm is row 175.
+                 Assert.InRange(RowsIn(New Bitmap(f.PictureBox1.Image), 500, Color.Green).Min, 172, 178)
+             End Sub)
+        Dim commands = board.Commands
+        Assert.Equal("f043392000", commands(0))
+        Assert.True(commands.Skip(1).Take(500).All(Function(c) c = "m"))
+    End Sub
+
+    <Theory>
+    <InlineData("LTDZ 35-4400M with ADF4351", "a04300000000002000050010")>
+    <InlineData("D6 JTGP-1033 with ADF4351", "x043000000000020000500")>
+    Public Sub CloneBoardsGetTheFirstSweepTwiceAndTheFirstAnswerIsDrained(ByVal model As String, ByVal command As String)
+        Dim f = StartWithBoard(board)
+        OnUi(Sub()
+                 f.ComboBox4.SelectedItem = model
+                 f.TextBox1.Text = "430"
+                 f.TextBox2.Text = "440"
+                 Sweep(f, 1500)
+                 Assert.InRange(Val(f.TextBox66.Text), -32, -28)
+                 Assert.InRange(CType(GetField(f, "trace1"), Point()).OrderBy(Function(p) p.Y).First.X, 390, 394)
+             End Sub)
+        Dim commands = board.Commands
+        Assert.Equal({command, command}, commands.Take(2))
+        Assert.True(commands.Length > 2)
+        Assert.True(commands.All(Function(c) c = command))
+    End Sub
+
+    ' LOF -500 MHz: the carrier's column 392 is drawn mirrored at 608, in the spectrum and the waterfall.
+    <Fact>
+    Public Sub NegativeLofMirrorsSpectrumAndWaterfall()
+        Dim f = StartWithBoard(board)
+        OnUi(Sub()
+                 f.TextBox1.Text = "430"
+                 f.TextBox2.Text = "440"
+                 f.TextBox7.Text = "-500"
+                 Sweep(f, 1000)
+                 Dim spectrum = Picture(f.PictureBox1)
+                 Assert.InRange(RowsIn(spectrum, 608, Forms.Form8.PictureBox2.BackColor).Min, 178, 190)
+                 Assert.True(RowsIn(spectrum, 392, Forms.Form8.PictureBox2.BackColor).Min > 400)
+                 Dim waterfall = CType(f.PictureBox2.Image, Bitmap)
+                 Assert.True(waterfall.GetPixel(608, 0).R > 200 AndAlso waterfall.GetPixel(392, 0).R < 100)
+             End Sub)
     End Sub
 End Class
