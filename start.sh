@@ -7,6 +7,7 @@ root=$(cd "$(dirname "$0")" && pwd)
 if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a -s "-screen 0 1600x1000x24" bash "$root/start.sh" "$@"; fi
 dotnet build "$root/src/TorveTix.vbproj" -v q -nologo
 make -s -C "$root/stubs"
+bash "$root/stubs/printer.sh"
 [ $# -gt 0 ] || set -- 433.92:-30 1200:-45:27
 python3 "$root/stubs/board.py" --port /dev/ttyUSB0 --log "$root/stubs/board.log" "$@" &
 trap 'kill $! 2>/dev/null' EXIT

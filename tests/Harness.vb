@@ -64,14 +64,26 @@ Public Module Harness
         Environment.CurrentDirectory = work
         Registry.CurrentUser.DeleteSubKeyTree("Software\SMA Simple Spectrum", False)
         If prepare IsNot Nothing Then prepare(work)
+        Return Restart()
+    End Function
+
+    ''' <summary>Closes the window and starts the program again in the same working folder and registry.</summary>
+    Public Function Restart() As TorveTix.Form1
+        CloseProgram()
         Dim main As TorveTix.Form1 = Nothing
         OnUi(Sub()
                  main = TorveTix.My.MyProject.Forms.Form1
                  Dim load As EventHandler = CType([Delegate].CreateDelegate(GetType(EventHandler), main, "Form1_Load"), EventHandler)
                  RemoveHandler main.Load, load
-                 main.read_transponder_lists()
-                 SetField(main, "save_trace", CByte(10))
-                 main.load_settings()
+                 AddHandler main.Load, Sub()
+                                           main.read_transponder_lists()
+                                           SetField(main, "save_trace", CByte(10))
+                                           main.load_settings()
+                                       End Sub
+                 ' Mono places each new window further down and right; one start of the program
+                 ' stands at the first place (a window position stored in the .ini still wins).
+                 main.StartPosition = FormStartPosition.Manual
+                 main.Location = Point.Empty
                  main.Show()
                  Application.DoEvents()
              End Sub)
@@ -86,6 +98,10 @@ Public Module Harness
                      TorveTix.My.MyProject.Forms.Form1.Close()
                      TorveTix.My.MyProject.Forms.Form1 = Nothing
                  End If
+                 ' The dialogs are default instances that outlive the window: the next start gets them afresh.
+                 TorveTix.My.MyProject.Forms.Form6 = Nothing
+                 TorveTix.My.MyProject.Forms.Form7 = Nothing
+                 TorveTix.My.MyProject.Forms.Form8 = Nothing
              End Sub)
     End Sub
 
@@ -196,6 +212,41 @@ Public Module Harness
         Return StartProgram(Sub(work) Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "Port", board.Port))
     End Function
 
+    ''' <summary>Selects the tab page that holds the control, as a person does before using it.</summary>
+    Public Sub ShowTabOf(ByVal control As Control)
+        Dim c As Control = control
+        While c IsNot Nothing
+            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+            c = c.Parent
+        End While
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Clicks a control that has no PerformClick (a check box, a picture box) as a mouse click does.</summary>
+    Public Sub ClickOn(ByVal control As Control)
+        control.GetType.GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next colour or file dialog: Mono shows it in a form of its own, whose owner
+    ''' field is the dialog.
+    ''' </summary>
+    Public Sub WhenDialogShown(ByVal action As Action(Of Object))
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               Dim shown = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(o) o.Visible AndAlso o.GetType.Name = "DialogForm")
+                               If shown Is Nothing Then Exit Sub
+                               t.Stop()
+                               t.Dispose()
+                               action(GetField(shown, "owner"))
+                           End Sub
+        t.Start()
+    End Sub
+
+    Public Function FileDialogField(ByVal dialog As Object, ByVal name As String) As Object
+        Return GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
+    End Function
     Public Function GetField(ByVal target As Object, ByVal name As String) As Object
         Return target.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(target)
     End Function
