@@ -121,27 +121,6 @@ Public Module Harness
         t.Start()
     End Sub
 
-    ''' <summary>
-    ''' Answers the next Save/Open file dialog as a person would: types the name into its
-    ''' "File name:" box and presses Save or Open (Mono shows the dialog as a form of its own).
-    ''' </summary>
-    Public Sub AnswerFileDialog(ByVal fileName As String)
-        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each dialog In Application.OpenForms.Cast(Of Form).ToArray
-                                   If dialog.Visible AndAlso dialog.GetType.Name = "DialogForm" Then
-                                       t.Stop()
-                                       t.Dispose()
-                                       Dim label = dialog.Controls.OfType(Of Label).First(Function(l) l.Text = "File name:")
-                                       dialog.Controls.OfType(Of ComboBox).OrderBy(Function(c) Math.Abs(c.Top - label.Top)).First.Text = fileName
-                                       dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
-                                       Exit Sub
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
-
     ''' <summary>Lets the window process its messages and timers for the given time.</summary>
     Public Sub Pump(ByVal milliseconds As Integer)
         Dim until = DateTime.Now.AddMilliseconds(milliseconds)

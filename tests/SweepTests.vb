@@ -1,5 +1,3 @@
-Imports TorveTix.My.MyProject
-
 Public Class SweepTests
     Implements IDisposable
 
@@ -14,11 +12,8 @@ Public Class SweepTests
     ' 5..-90 dB scale is row 184.
     <Fact>
     Public Sub LiveSweepShowsTheCarrierFromTheBoardsAnswerAndAttenuationLowersIt()
-        Dim f = StartWithBoard(board)
+        Dim f = SweepFrom430To440(board, 1500)
         OnUi(Sub()
-                 f.TextBox1.Text = "430"
-                 f.TextBox2.Text = "440"
-                 Sweep(f, 1500)
                  Assert.Equal("START", f.Button1.Text)
                  Assert.InRange(Val(f.TextBox65.Text), -83, -78)
                  Assert.InRange(Val(f.TextBox66.Text), -32, -28)
@@ -29,15 +24,15 @@ Public Class SweepTests
                      Assert.InRange(peak.X, 390, 394)
                      Assert.InRange(peak.Y, 178, 190)
                  Next
-                 Dim live = RowsIn(Picture(f.PictureBox1), 392, Forms.Form8.PictureBox2.BackColor)
+                 Dim live = RowsIn(Picture(f.PictureBox1), 392, LiveColour)
                  Assert.InRange(live.Min, 178, 190)
                  Dim waterfall = CType(f.PictureBox2.Image, Bitmap)
                  Assert.True(waterfall.GetPixel(392, 0).R > 200 AndAlso waterfall.GetPixel(100, 0).B > waterfall.GetPixel(100, 0).R)
 
-                 f.TabControl1.SelectedTab = f.TabPage10
+                 ShowTabOf(f.TextBox90)
                  f.TextBox90.Text = "10"
                  f.Button111.PerformClick()
-                 f.TabControl1.SelectedTab = f.TabPage1
+                 ShowTabOf(f.Button1)
                  Assert.Equal("10", RegistryValue("Attenuation"))
                  Sweep(f, 800)
                  Assert.InRange(Val(f.TextBox66.Text), -42, -38)
@@ -66,12 +61,9 @@ Public Class SweepTests
     <InlineData("LTDZ 35-4400M with ADF4351", "a04300000000002000050010")>
     <InlineData("D6 JTGP-1033 with ADF4351", "x043000000000020000500")>
     Public Sub CloneBoardsGetTheFirstSweepTwiceAndTheFirstAnswerIsDrained(ByVal model As String, ByVal command As String)
-        Dim f = StartWithBoard(board)
+        Dim f = SweepFrom430To440(board, 8000, Sub(form) form.ComboBox4.SelectedItem = model, Function() board.Commands.Length >= 4)
         OnUi(Sub()
-                 f.ComboBox4.SelectedItem = model
-                 f.TextBox1.Text = "430"
-                 f.TextBox2.Text = "440"
-                 Sweep(f, 1500)
+                 Pump(400)
                  Assert.InRange(Val(f.TextBox66.Text), -32, -28)
                  Assert.InRange(CType(GetField(f, "trace1"), Point()).OrderBy(Function(p) p.Y).First.X, 390, 394)
              End Sub)
@@ -84,15 +76,11 @@ Public Class SweepTests
     ' LOF -500 MHz: the carrier's column 392 is drawn mirrored at 608, in the spectrum and the waterfall.
     <Fact>
     Public Sub NegativeLofMirrorsSpectrumAndWaterfall()
-        Dim f = StartWithBoard(board)
+        Dim f = SweepFrom430To440(board, 1000, Sub(form) form.TextBox7.Text = "-500")
         OnUi(Sub()
-                 f.TextBox1.Text = "430"
-                 f.TextBox2.Text = "440"
-                 f.TextBox7.Text = "-500"
-                 Sweep(f, 1000)
                  Dim spectrum = Picture(f.PictureBox1)
-                 Assert.InRange(RowsIn(spectrum, 608, Forms.Form8.PictureBox2.BackColor).Min, 178, 190)
-                 Assert.True(RowsIn(spectrum, 392, Forms.Form8.PictureBox2.BackColor).Min > 400)
+                 Assert.InRange(RowsIn(spectrum, 608, LiveColour).Min, 178, 190)
+                 Assert.True(RowsIn(spectrum, 392, LiveColour).Min > 400)
                  Dim waterfall = CType(f.PictureBox2.Image, Bitmap)
                  Assert.True(waterfall.GetPixel(608, 0).R > 200 AndAlso waterfall.GetPixel(392, 0).R < 100)
              End Sub)
