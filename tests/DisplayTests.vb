@@ -111,7 +111,7 @@ Public Class DisplayTests
     End Sub
 
     ' Job 6 with issue 10's slip 4: on the mirrored view a point marker stays where it was clicked.
-    <Fact(Skip:="needs issue 10's slip 4 mended (branch slips)")>
+    <Fact>
     Public Sub PointMarkerOnTheMirroredViewStaysWhereClicked()
         Dim f = SweepFrom430To440(board, 600, Sub(form) form.TextBox7.Text = "-500")
         OnUi(Sub()
