@@ -329,6 +329,7 @@ Partial Public Class Form1
         ' ".500".
         TextBox25.Text = Replace(Format((Val(min) + Val(max)) / 2, ".000"), ", ", ".")
         TextBox26.Text = Replace(Format(Val(max) - Val(min), ".000"), ", ", ".")
+        TextBox24.Text = Replace(Format((Val(max) - Val(min)) / Val(ComboBox8.Text), "0.000"), ",", ".")
 
         center = False
 

@@ -51,6 +51,7 @@ Public Class KeypadTests
                  Assert.Equal("100.000", f.TextBox1.Text)
                  Assert.Equal("2250.000", f.TextBox25.Text)
                  Assert.Equal("4300.000", f.TextBox26.Text)
+                 Assert.Equal("8.600", f.TextBox24.Text)
 
                  Answer(Keypad, "2", "<-", "2")
                  ClickBox(f.TextBox2)
