@@ -48,6 +48,29 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' Same entry, conversion and range rule as TextBox14_MouseClick, for the first preset's start
+    ''' and end boxes and the second preset's end box.
+    ''' </summary>
+    Private Sub TextBox11_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox11.MouseClick, TextBox12.MouseClick, TextBox13.MouseClick
+        Dim box As TextBox = sender
+        Form3.ShowDialog()
+        Dim st1 As String = Form3.Label1.Text
+        Dim st2 As String = box.Text
+        If st1 <> "CANCEL" Then
+            If InStr(st1, " MHz") > 0 Then
+                st2 = Trim(Str(Val(st1)))
+            ElseIf InStr(st1, " KHz") > 0 Then
+                st2 = Trim(Str(Val(st1) / 1000))
+            ElseIf InStr(st1, " Hz") > 0 Then
+                st2 = Trim(Str(Val(st1) / 1000000))
+            End If
+            If Val(st2) >= min_freq And Val(st2) <= max_freq Then
+                box.Text = Replace(Format(Val(st2), ".000"), ",", ".")
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Same entry, conversion and range rule as TextBox14_MouseClick.
     ''' </summary>
     Private Sub TextBox30_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TextBox30.MouseClick

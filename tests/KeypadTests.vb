@@ -27,7 +27,7 @@ Public Class KeypadTests
     ''' Presses the keys with these captions when the dialog next opens; one still open afterwards
     ''' is closed as with its X.
     ''' </summary>
-    Private Shared Sub Answer(ByVal dialog As Form, ByVal ParamArray keys() As String)
+    Friend Shared Sub Answer(ByVal dialog As Form, ByVal ParamArray keys() As String)
         WhenShown(dialog, Sub()
                               For Each k In keys
                                   dialog.Controls.OfType(Of Button).Single(Function(b) b.Text = k).PerformClick()
