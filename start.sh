@@ -1,7 +1,9 @@
 #!/usr/bin/env bash
 # Builds the program and starts it from its build output folder, at its activation check, with
-# the stand-ins of stubs/: the sweep board on /dev/ttyUSB0 (chosen as COM port), the printer
-# queue. Arguments are the board's carriers (MHz:dBm or MHz:dBm:width-MHz).
+# the stand-ins of stubs/: the sweep board on /dev/ttyUSB0 (chosen as COM port), the GPS receiver
+# on /dev/ttyUSB1, the mail server on localhost (login operator, password secret, mails saved in
+# stubs/mail/), the printer queue. Arguments are the board's carriers (MHz:dBm or
+# MHz:dBm:width-MHz).
 set -eu
 root=$(cd "$(dirname "$0")" && pwd)
 if [ -z "${DISPLAY:-}" ]; then exec xvfb-run -a -s "-screen 0 1600x1000x24" bash "$root/start.sh" "$@"; fi
@@ -10,7 +12,12 @@ make -s -C "$root/stubs"
 bash "$root/stubs/printer.sh"
 [ $# -gt 0 ] || set -- 433.92:-30 1200:-45:27
 python3 "$root/stubs/board.py" --port /dev/ttyUSB0 --log "$root/stubs/board.log" "$@" &
-trap 'kill $! 2>/dev/null' EXIT
+standins=$!
+python3 "$root/stubs/gps.py" --port /dev/ttyUSB1 &
+standins="$standins $!"
+/usr/bin/python3 "$root/stubs/mail.py" --folder "$root/stubs/mail" --login operator --password secret &
+standins="$standins $!"
+trap 'kill $standins 2>/dev/null' EXIT
 python3 - <<'PY'
 # Stores /dev/ttyUSB0 as the chosen COM port, where Mono keeps HKEY_CURRENT_USER.
 import os, xml.etree.ElementTree as ET

@@ -143,33 +143,42 @@ Public Module Harness
 
     Public ReadOnly RepoFolder As String = Path.GetFullPath(Path.Combine(BuildFolder, "..", "..", "..", ".."))
 
-    ''' <summary>
-    ''' Starts the sweep board stand-in (stubs/board.py) on a pseudo-terminal of its own, with
-    ''' carriers given as "MHz:dBm" or "MHz:dBm:width". Port is the path to choose in Setup, Log
-    ''' the file that lists every command the board received. Dispose stops it.
-    ''' </summary>
-    Public Class Board
+    ''' <summary>A stand-in of stubs/ run with Debian's Python in a folder of its own; Dispose stops it.</summary>
+    Public MustInherit Class StandIn
         Implements IDisposable
-        Public ReadOnly Port As String
-        Public ReadOnly Log As String
-        Private ReadOnly proc As Process
+        Protected ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "standin-" & Guid.NewGuid.ToString("N"))
+        Private proc As Process
 
-        Public Sub New(ByVal ParamArray carriers() As String)
-            Dim dir = Path.Combine(Path.GetTempPath(), "board-" & Guid.NewGuid.ToString("N"))
-            Directory.CreateDirectory(dir)
-            Port = Path.Combine(dir, "ttyUSB0")
-            Log = Path.Combine(dir, "board.log")
-            Dim args = """" & Path.Combine(RepoFolder, "stubs", "board.py") & """ --port " & Port & " --log " & Log
-            For Each c In carriers
-                args &= " " & c
-            Next
-            Dim psi As New ProcessStartInfo("python3", args) With {.UseShellExecute = False}
+        ''' <summary>Starts the script with its arguments and waits up to 10 s until ready holds.</summary>
+        Protected Sub Run(ByVal script As String, ByVal arguments As String, ByVal ready As Func(Of Boolean))
+            Directory.CreateDirectory(Folder)
+            Dim psi As New ProcessStartInfo("/usr/bin/python3", """" & Path.Combine(RepoFolder, "stubs", script) & """ " & arguments) With {.UseShellExecute = False}
             psi.EnvironmentVariables.Remove("LD_PRELOAD")
             proc = Process.Start(psi)
             Dim until = DateTime.Now.AddSeconds(10)
-            While Not File.Exists(Port) AndAlso DateTime.Now < until
+            While Not ready() AndAlso DateTime.Now < until
                 Thread.Sleep(50)
             End While
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If Not proc.HasExited Then proc.Kill()
+            proc.WaitForExit()
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' The sweep board stand-in (stubs/board.py) on a pseudo-terminal of its own, with carriers
+    ''' given as "MHz:dBm" or "MHz:dBm:width". Port is the path to choose in Setup, Log the file
+    ''' that lists every command the board received.
+    ''' </summary>
+    Public Class Board
+        Inherits StandIn
+        Public ReadOnly Port As String = Path.Combine(Folder, "ttyUSB0")
+        Public ReadOnly Log As String = Path.Combine(Folder, "board.log")
+
+        Public Sub New(ByVal ParamArray carriers() As String)
+            Run("board.py", "--port " & Port & " --log " & Log & " " & String.Join(" ", carriers), Function() File.Exists(Port))
         End Sub
 
         ''' <summary>The commands received so far, one a line, without the leading 0x8F.</summary>
@@ -179,11 +188,42 @@ Public Module Harness
                 Return t.ReadToEnd.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
             End Using
         End Function
+    End Class
 
-        Public Sub Dispose() Implements IDisposable.Dispose
-            If Not proc.HasExited Then proc.Kill()
-            proc.WaitForExit()
+    ''' <summary>The GPS receiver stand-in (stubs/gps.py): a $GPGGA sentence a second on Port, at a fixed position.</summary>
+    Public Class Gps
+        Inherits StandIn
+        Public ReadOnly Port As String = Path.Combine(Folder, "ttyUSB1")
+
+        Public Sub New(ByVal latitude As String, ByVal longitude As String)
+            Run("gps.py", "--port " & Port & " --lat " & latitude & " --lon " & longitude & " --north 0", Function() File.Exists(Port))
         End Sub
+    End Class
+
+    ''' <summary>
+    ''' The mail server stand-in (stubs/mail.py) on localhost port 25, taking the login and
+    ''' password given here; Messages are the mails it received.
+    ''' </summary>
+    Public Class MailServer
+        Inherits StandIn
+
+        Public Sub New(ByVal login As String, ByVal password As String)
+            Run("mail.py", "--folder " & Folder & " --login " & login & " --password " & password, AddressOf Listening)
+        End Sub
+
+        Private Shared Function Listening() As Boolean
+            Try
+                Using c As New Net.Sockets.TcpClient("localhost", 25)
+                    Return True
+                End Using
+            Catch ex As Net.Sockets.SocketException
+                Return False
+            End Try
+        End Function
+
+        Public Function Messages() As String()
+            Return Directory.GetFiles(Folder, "*.eml").OrderBy(Function(n) n).Select(Function(n) File.ReadAllText(n)).ToArray
+        End Function
     End Class
 
     ''' <summary>Starts the program with the board's port stored as the chosen COM port.</summary>

@@ -20,16 +20,6 @@ Public Class MeasureTests
         Pump(300)
     End Sub
 
-    ''' <summary>Presses NEXT until the measurement panel shows.</summary>
-    Private Sub ShowPanel(ByVal f As TorveTix.Form1, ByVal panel As GroupBox)
-        For n = 1 To 5
-            If panel.Visible Then Exit Sub
-            Dim shownNext = {f.Button57, f.Button94, f.Button58, f.Button59, f.Button101}.First(Function(b) b.Parent.Visible)
-            shownNext.PerformClick()
-        Next
-        Assert.True(panel.Visible)
-    End Sub
-
     ''' <summary>How many rows between top and bottom have a pixel near the colour around column x.</summary>
     Private Function Drawn(ByVal shown As Bitmap, ByVal x As Integer, ByVal colour As Color, ByVal top As Integer, ByVal bottom As Integer) As Integer
         Return RowsIn(shown, x, colour).Where(Function(y) y >= top AndAlso y <= bottom).Count

@@ -81,4 +81,14 @@ Public Module Spectrum
         Mouse(f.PictureBox1, "MouseMove", MouseButtons.None, x, 200)
         Mouse(f.PictureBox1, "MouseClick", button, x, 200)
     End Sub
+
+    ''' <summary>Presses NEXT on the Spectrum tab until the measurement panel shows.</summary>
+    Public Sub ShowPanel(ByVal f As TorveTix.Form1, ByVal panel As GroupBox)
+        For n = 1 To 5
+            If panel.Visible Then Exit Sub
+            Dim shownNext = {f.Button57, f.Button94, f.Button58, f.Button59, f.Button101}.First(Function(b) b.Parent.Visible)
+            shownNext.PerformClick()
+        Next
+        Assert.True(panel.Visible)
+    End Sub
 End Module
