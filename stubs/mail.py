@@ -4,8 +4,9 @@ python3-aiosmtpd (run it with /usr/bin/python3).
 
 Serves SMTP on localhost (port 25 by default) with STARTTLS and a self-signed certificate for
 "localhost", made once in stubs/mailcert/ and added to the Mono trust store of this HOME
-(cert-sync --user; Mono trusts one certificate per name, so every start uses the same one). Logins are accepted only with the LOGIN and PASSWORD given here. Each message received
-is saved to FOLDER as NNNN.eml.
+(cert-sync --user; Mono trusts one certificate per name, so every start uses the same one).
+Logins are accepted only with the LOGIN and PASSWORD given here. Each message received is saved
+to FOLDER as NNNN.eml.
 """
 import argparse, os, signal, ssl, subprocess, threading, warnings
 

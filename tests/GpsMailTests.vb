@@ -149,7 +149,7 @@ Public Class GpsMailTests
         Return f
     End Function
 
-    ' The northern and eastern position of the issue, and a southern and western one (negative).
+    ' A northern and eastern position, and a southern and western one (shown negative).
     <Theory>
     <InlineData("48.1173", "11.516667", ",4807.038,N,01131.000,E,", "48.11730", "11.51667")>
     <InlineData("-33.8568", "-151.2093", ",3351.408,S,15112.558,W,", "-33.85680", "-151.20930")>
