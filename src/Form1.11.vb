@@ -124,7 +124,7 @@ Partial Public Class Form1
         grill(9, 1) = "8" : grill(10, 1) = "9" : grill(11, 1) = "A" : grill(12, 1) = "B"
         grill(13, 1) = "C" : grill(14, 1) = "D" : grill(15, 1) = "E" : grill(16, 1) = "F"
 
-        Dim a$ = TextBox62.Text
+        Dim a$ = Form4.ComboBox1.Text
         Dim x As Integer, y As Integer, p As Integer, k As Integer
 
         grill(1, 1) = "0" : grill(2, 1) = "1" : grill(3, 1) = "2" : grill(4, 1) = "3"
@@ -151,7 +151,8 @@ Partial Public Class Form1
             Next
             b = b + grill(x, y)
         Next
-        Clipboard.SetText(TextBox62.Text, TextDataFormat.Text)
+        TextBox62.Text = b
+        Clipboard.SetText(b, TextDataFormat.Text)
     End Sub
 
     Private Sub Button48_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button48.Click
@@ -205,11 +206,9 @@ Partial Public Class Form1
             auto_dbmax = 0
             auto_dbmin = 1024
             ' The header order matches what the Record button writes: start, stop, steps.
-            start_f = Val(sr.ReadLine)
-            end_f = Val(sr.ReadLine)
+            TextBox1.Text = sr.ReadLine : start_f = Val(TextBox1.Text)
+            TextBox2.Text = sr.ReadLine : end_f = Val(TextBox2.Text)
             steps = Val(sr.ReadLine)
-            TextBox1.Text = start_f
-            TextBox2.Text = end_f
             ComboBox8.Text = steps
             c3 = steps.ToString
             ' The step count read from the file is held between 100 and 1000.
@@ -351,8 +350,6 @@ Partial Public Class Form1
             sw.WriteLine(DateTime.Now.ToString)
             sw.WriteLine("---")
             sw.Close()
-            Timer2.Enabled = False
-            CheckBox4.Checked = False
             System.Windows.Forms.Application.DoEvents()
             log_marker1 = True
         End If

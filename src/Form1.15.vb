@@ -337,10 +337,10 @@ Partial Public Class Form1
         ' Maps the marker onto a 0 to 1000 scale across the sweep. For example, start 100, stop
         ' 200 and marker 150 give 1000 / 100 * 50 = 500. Stop equal to start divides by zero.
         marker = Int(1000 / (Val(TextBox2.Text) - Val(TextBox1.Text)) * (Val(TextBox4.Text) - Val(TextBox1.Text)))
-        ' Span readout is the second marker minus the first, plus 0.5, shown with three decimals.
-        ' For example, 150.2 and 145.0 give "5.700". Format follows the current culture, so commas
-        ' are turned into periods.
-        TextBox6.Text = Replace(Format(Val(TextBox5.Text) - Val(TextBox4.Text) + 0.5, ".000"), ",", ".")
+        ' Span readout is the second marker minus the first, shown with three decimals. For
+        ' example, 150.2 and 145.0 give "5.200". Format follows the current culture, so commas are
+        ' turned into periods.
+        TextBox6.Text = Replace(Format(Val(TextBox5.Text) - Val(TextBox4.Text), ".000"), ",", ".")
     End Sub
 
     ''' <summary>
@@ -372,7 +372,7 @@ Partial Public Class Form1
         ' Uses the same 0 to 1000 scale as marker. For example, start 100, stop 200 and marker 175
         ' give 750.
         marker1 = Int(1000 / (Val(TextBox2.Text) - Val(TextBox1.Text)) * (Val(TextBox5.Text) - Val(TextBox1.Text)))
-        TextBox6.Text = Replace(Format(Val(TextBox5.Text) - Val(TextBox4.Text) + 0.5, ".000"), ",", ".")
+        TextBox6.Text = Replace(Format(Val(TextBox5.Text) - Val(TextBox4.Text), ".000"), ",", ".")
     End Sub
 
 

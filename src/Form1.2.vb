@@ -129,9 +129,9 @@ Partial Public Class Form1
             pos = Int(Val(TextBox1.Text) + transponder(k) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000)
 
             For j As Integer = 0 To total_satellite
-                ' Row 1 of each column holds that column's stored row index as text, so this walks
-                ' the frequency rows starting at row 2.
-                For z As Double = 2 To Val(transponder_list(1, j))
+                ' Row 1 of each column holds that column's next free row as text, so this walks
+                ' the frequency rows from row 2 up to the last one filled.
+                For z As Double = 2 To Val(transponder_list(1, j)) - 1
                     ' A peak adds one for every list entry within plus or minus sensitivity, so
                     ' one peak can score several times in the same column.
                     If Val(transponder_list(z, j)) - sensitivity <= pos And pos <= Val(transponder_list(z, j)) + sensitivity Then list(j) = list(j) + 1
@@ -148,7 +148,7 @@ Partial Public Class Form1
         ' With no peaks (trans_count 0) the loop above never runs, max stays 0 and this branch is
         ' skipped, so the division below never sees zero.
         If max > 0 Then
-            For k = 1 To total_satellite
+            For k = 0 To total_satellite - 1
                 If list(k) = max Then
                     satellite_id = k
                     ' Every column tied at the maximum is listed on its own line, and satellite_id

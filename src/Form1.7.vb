@@ -415,8 +415,11 @@ Partial Public Class Form1
 
                     first_time = False
 
-                    auto_dbmax = high_level
-                    auto_dbmin = low_level
+                    ' A pass cut short by STOP leaves the AUTO levels of the last complete pass.
+                    If Button1.Text = "STOP" Then
+                        auto_dbmax = high_level
+                        auto_dbmin = low_level
+                    End If
 
                     avg = avg + 1
 
@@ -699,7 +702,7 @@ Partial Public Class Form1
                 End If
             End If
 
-            TextBox6.Text = Replace(Format(Val(TextBox5.Text) - Val(TextBox4.Text) + 0.5, ".000"), ",", ".")
+            TextBox6.Text = Replace(Format(Val(TextBox5.Text) - Val(TextBox4.Text), ".000"), ",", ".")
         End If
     End Sub
 

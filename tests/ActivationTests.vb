@@ -79,22 +79,24 @@ Public Class ActivationTests
     End Sub
 
     <Fact>
-    Public Sub SelectMacAddressListsTheAdaptersAndCopiesTheSystemCode()
+    Public Sub SelectMacAddressListsTheAdaptersAndShowsAndCopiesTheSystemCodeOfTheOneChosen()
         Dim f = StartProgram()
         OnUi(Sub()
-                 f.TextBox62.Text = "B469FCE4F64C"
+                 f.TextBox62.Text = "000000000000"
                  Dim listed As New List(Of String)
                  WhenShown(TorveTix.My.MyProject.Forms.Form4, Sub()
                                                                   For Each item In TorveTix.My.MyProject.Forms.Form4.ComboBox1.Items
                                                                       listed.Add(item.ToString)
                                                                   Next
+                                                                  ' An address of our own: each digit plus the key's digit, mod 16.
+                                                                  TorveTix.My.MyProject.Forms.Form4.ComboBox1.SelectedIndex = TorveTix.My.MyProject.Forms.Form4.ComboBox1.Items.Add("B469FCE4F64C")
                                                                   TorveTix.My.MyProject.Forms.Form4.Button1.PerformClick()
                                                               End Sub)
                  ShowTabOf(f.Button47)
                  f.Button47.PerformClick()
                  Dim expected = NetworkInterface.GetAllNetworkInterfaces.Select(Function(n) n.GetPhysicalAddress.ToString).Where(Function(m) m <> "").ToList
                  Assert.Equal(expected, listed)
-                 Assert.Equal("B469FCE4F64C", Clipboard.GetText)
+                 Assert.Equal({"AA8E94F4A26B", "AA8E94F4A26B"}, {f.TextBox62.Text, Clipboard.GetText})
              End Sub)
     End Sub
 End Class

@@ -36,6 +36,9 @@ Public Class DisplayTests
                  Assert.Equal("-95", f.Label34.Text)
                  ' -30 to -95 dB: -32 dBm is row 15.
                  Assert.InRange(RowsIn(Picture(f.PictureBox1), 392, LiveColour).Min, 13, 21)
+                 ' STOP cut the last pass short; AUTO after it keeps the last complete pass's levels.
+                 f.Button45.PerformClick()
+                 Assert.Equal({"-30", "-95"}, {f.Label33.Text, f.Label34.Text})
              End Sub)
     End Sub
 
@@ -83,8 +86,7 @@ Public Class DisplayTests
                  ClickSpectrum(f, MouseButtons.Left, 600)
                  Assert.Equal("433.920", f.TextBox4.Text)
                  Assert.Equal("436.000", f.TextBox5.Text)
-                 ' The bandwidth box adds half a MHz to the markers' distance, as the code does everywhere.
-                 Assert.Equal("2.580", f.TextBox6.Text)
+                 Assert.Equal("2.080", f.TextBox6.Text)
                  Dim picture = Spectrum.Picture(f.PictureBox1)
                  Assert.Contains(RowsIn(picture, 392, Color.Red), Function(y) y >= 191 AndAlso y <= 199)
                  Assert.Contains(RowsIn(picture, 600, LiveColour), Function(y) y > 430)
@@ -100,7 +102,7 @@ Public Class DisplayTests
                                         End Sub)
                  Mouse(f.TextBox5, "MouseClick", MouseButtons.Left, 5, 5)
                  Assert.Equal("435", f.TextBox5.Text)
-                 Assert.Equal("1.580", f.TextBox6.Text)
+                 Assert.Equal("1.080", f.TextBox6.Text)
                  Assert.Contains(RowsIn(Spectrum.Picture(f.PictureBox1), 500, Color.Orange), Function(y) y >= 441 AndAlso y <= 453)
 
                  f.Button92.PerformClick()

@@ -107,45 +107,81 @@ Public Class GpsMailTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub MarkerOneLogRecordsTheLevelAndThePositionShown()
-        Using board As New Board("433.92:-30:0.2")
-            Dim f = SweepFrom430To440(board, 800)
-            Dim log = Path.GetFullPath("marker.sfl")
-            OnUi(Sub()
-                     ClickSpectrum(f, MouseButtons.Left, 392)
-                     f.TextBox69.Text = "48.11730"
-                     f.TextBox70.Text = "11.51667"
-                     AnswerFileDialog(log)
-                     f.Button52.PerformClick()
-                     Assert.Equal("Stop Log on Marker 1", f.Button52.Text)
-                     Sweep(f, 800)
-                     f.Button52.PerformClick()
-                     Assert.Equal("Start Log on Marker 1", f.Button52.Text)
-                 End Sub)
-            Dim lines = File.ReadAllLines(log)
-            Assert.Equal("433.920", lines(0))
-            Assert.Equal("---", lines(2))
-            Assert.True(lines.Length >= 7 AndAlso (lines.Length - 3) Mod 4 = 0)
-            For r = 3 To lines.Length - 1 Step 4
-                Assert.InRange(Val(lines(r)), -32, -28)
-                Assert.Equal({"48.11730", "11.51667", "---"}, lines.Skip(r + 1).Take(3))
-            Next
-        End Using
+    ''' <summary>Reads the port: Mono never raises DataReceived, so the handler is called as the port would.</summary>
+    Private Sub ReadPort(ByVal f As TorveTix.Form1)
+        GetType(TorveTix.Form1).GetMethod("SerialPort1_DataReceived", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.SerialPort1, Nothing})
     End Sub
 
     ''' <summary>Opens the receiver's port as typed in Setup, lets a sentence arrive and shows it.</summary>
+    Private Sub UseReceiver(ByVal f As TorveTix.Form1, ByVal gps As Gps)
+        ShowTabOf(f.CheckBox4)
+        f.ComboBox3.Text = gps.Port
+        f.CheckBox4.Checked = True
+        Pump(1500)
+        ReadPort(f)
+        Pump(700)
+    End Sub
+
+    ''' <summary>Runs the steps in turn, each the given time after the last one ended, from inside a running loop.</summary>
+    Private Sub InTurn(ByVal milliseconds As Integer, ByVal ParamArray steps() As Action)
+        Dim pending As New Queue(Of Action)(steps)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = milliseconds}
+        AddHandler t.Tick, Sub()
+                               t.Stop()
+                               pending.Dequeue()()
+                               If pending.Count > 0 Then t.Start() Else t.Dispose()
+                           End Sub
+        t.Start()
+    End Sub
+
+    ' The receiver moves half a minute of latitude north a second. The log runs while the sweep
+    ' does, and the receiver is read twice during it.
+    <Fact>
+    Public Sub MarkerOneLogRecordsTheLevelAndThePositionOfTheMovingReceiver()
+        Using board As New Board("433.92:-30:0.2"), gps As New Gps("48.1173", "11.516667", "0.5")
+            Dim f = SweepFrom430To440(board, 800)
+            Dim log = Path.GetFullPath("marker.sfl")
+            Dim shown As New List(Of String)
+            OnUi(Sub()
+                     UseReceiver(f, gps)
+                     shown.Add(f.TextBox69.Text)
+                     ShowTabOf(f.Button52)
+                     ClickSpectrum(f, MouseButtons.Left, 392)
+                     AnswerFileDialog(log)
+                     InTurn(1200, Sub() f.Button52.PerformClick(),
+                                  Sub() ReadPort(f),
+                                  Sub()
+                                      shown.Add(f.TextBox69.Text)
+                                      ReadPort(f)
+                                  End Sub,
+                                  Sub()
+                                      shown.Add(f.TextBox69.Text)
+                                      f.Button52.PerformClick()
+                                  End Sub,
+                                  Sub() f.Button1.PerformClick())
+                     f.Button1.PerformClick()
+                     Assert.Equal("Start Log on Marker 1", f.Button52.Text)
+                 End Sub)
+            Assert.True(Val(shown(0)) < Val(shown(1)) AndAlso Val(shown(1)) < Val(shown(2)), String.Join(" ", shown))
+            Dim lines = File.ReadAllLines(log)
+            Assert.Equal("433.920", lines(0))
+            Assert.Equal("---", lines(2))
+            Assert.True((lines.Length - 3) Mod 4 = 0)
+            Dim latitudes As New List(Of String)
+            For r = 3 To lines.Length - 1 Step 4
+                Assert.InRange(Val(lines(r)), -32, -28)
+                latitudes.Add(lines(r + 1))
+                Assert.Equal({"11.51667", "---"}, lines.Skip(r + 2).Take(2))
+            Next
+            ' The records follow the position shown while they were written.
+            Assert.Equal(shown, latitudes.Distinct)
+        End Using
+    End Sub
+
+    ''' <summary>Starts the program and reads the receiver.</summary>
     Private Function ReadReceiver(ByVal gps As Gps) As TorveTix.Form1
         Dim f = StartProgram()
-        OnUi(Sub()
-                 ShowTabOf(f.CheckBox4)
-                 f.ComboBox3.Text = gps.Port
-                 f.CheckBox4.Checked = True
-                 Pump(1500)
-                 ' Mono never raises DataReceived: the handler is called as the port would.
-                 GetType(TorveTix.Form1).GetMethod("SerialPort1_DataReceived", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.SerialPort1, Nothing})
-                 Pump(700)
-             End Sub)
+        OnUi(Sub() UseReceiver(f, gps))
         Return f
     End Function
 

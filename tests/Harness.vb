@@ -190,13 +190,16 @@ Public Module Harness
         End Function
     End Class
 
-    ''' <summary>The GPS receiver stand-in (stubs/gps.py): a $GPGGA sentence a second on Port, at a fixed position.</summary>
+    ''' <summary>
+    ''' The GPS receiver stand-in (stubs/gps.py): a $GPGGA sentence a second on Port, from a
+    ''' position that moves the given minutes of latitude north with each sentence.
+    ''' </summary>
     Public Class Gps
         Inherits StandIn
         Public ReadOnly Port As String = Path.Combine(Folder, "ttyUSB1")
 
-        Public Sub New(ByVal latitude As String, ByVal longitude As String)
-            Run("gps.py", "--port " & Port & " --lat " & latitude & " --lon " & longitude & " --north 0", Function() File.Exists(Port))
+        Public Sub New(ByVal latitude As String, ByVal longitude As String, Optional ByVal north As String = "0")
+            Run("gps.py", "--port " & Port & " --lat " & latitude & " --lon " & longitude & " --north " & north, Function() File.Exists(Port))
         End Sub
     End Class
 

@@ -108,15 +108,20 @@ Public Class MeasureTests
         End Using
     End Sub
 
+    ''' <summary>Turns on transponder recognition and satellite identification and sweeps 250 MHz around the centre.</summary>
+    Private Sub Identify(ByVal f As TorveTix.Form1, ByVal centre As String)
+        ShowPanel(f, f.GroupBox17)
+        f.CheckBox6.Checked = True
+        f.CheckBox7.Checked = True
+        SweepAround(f, centre, "250")
+    End Sub
+
     <Fact>
     Public Sub IdentifiedSatelliteIsNamedWithItsPercentage()
         Using board As New Board("994:-30:8", "1082:-30:8", "1144:-30:8")
             Dim f = StartWithBoard(board)
             OnUi(Sub()
-                     ShowPanel(f, f.GroupBox17)
-                     f.CheckBox6.Checked = True
-                     f.CheckBox7.Checked = True
-                     SweepAround(f, "1075", "250")
+                     Identify(f, "1075")
                      Assert.EndsWith("Example Sat(19.2E) -  HL - Ku Band - 67%", CStr(GetField(f, "satellite_found")))
                      For Each b In {f.Button71, f.Button71, f.Button70, f.Button70, f.Button70}
                          b.PerformClick()
@@ -129,6 +134,25 @@ Public Class MeasureTests
         End Using
     End Sub
 
+    ' The list's vertical low band, its first column: 10979, 11038 and 11097 MHz at 1229, 1288
+    ' and 1347 MHz.
+    <Fact>
+    Public Sub SatelliteOfTheFirstColumnIsNamedAndEntriesUnderANewMinimumSymbolRateNoLongerCount()
+        Using board As New Board("1229:-30:8", "1288:-30:8", "1347:-30:8")
+            Dim f = StartWithBoard(board)
+            OnUi(Sub()
+                     Identify(f, "1325")
+                     Assert.Equal(vbNewLine & "Example Sat(19.2E) -  VL - Ku Band - 100%", CStr(GetField(f, "satellite_found")))
+                     ' Every Ku entry of the list has symbol rate 22000.
+                     ShowTabOf(f.Button72)
+                     f.TextBox78.Text = "30000"
+                     f.Button72.PerformClick()
+                     SweepAround(f, "1325", "250")
+                     Assert.Equal("No satellite match", CStr(GetField(f, "satellite_found")))
+                 End Sub)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub RecordedSweepsReplayWithTimeAndPosition()
         Using board As New Board("433.92:-20")
@@ -137,19 +161,19 @@ Public Class MeasureTests
             Dim seen As String() = Nothing
             OnUi(Sub()
                      f.ComboBox8.Text = "100"
-                     f.TextBox26.Text = "10"
-                     f.TextBox25.Text = "435"
+                     f.TextBox26.Text = "1"
+                     f.TextBox25.Text = "433.9"
                      f.TextBox69.Text = "38.70000"
                      f.TextBox70.Text = "-9.14000"
                      AnswerFileDialog(log)
                      f.Button49.PerformClick()
                      Assert.Equal("Recording...", f.Button49.Text)
-                     SweepAround(f, "435", "10", 300)
+                     SweepAround(f, "433.9", "1", 300)
                      f.Button51.PerformClick()
                  End Sub)
             ' Start, stop, points; then per sweep 397 level bytes, latitude, longitude and time.
             Dim lines = File.ReadAllLines(log)
-            Assert.Equal({"430.000", "440.000", "100"}, lines.Take(3))
+            Assert.Equal({"433.400", "434.400", "100"}, lines.Take(3))
             Assert.Equal(0, (lines.Length - 3) Mod 400)
             Assert.Equal({"38.70000", "-9.14000"}, lines.Skip(400).Take(2))
             Assert.Matches("^\d\d:\d\d:\d\d$", lines(402))
@@ -170,10 +194,10 @@ Public Class MeasureTests
                      ' A waterfall row: the carrier hot at its column, the floor cold.
                      Dim waterfall = New Bitmap(f.PictureBox2.Image)
                      Dim newest = Math.Max(CInt(GetField(f, "m")) - 1, 0)
-                     Assert.True(waterfall.GetPixel(392, newest).R > 200 AndAlso waterfall.GetPixel(100, newest).R < 50)
+                     Assert.True(waterfall.GetPixel(520, newest).R > 200 AndAlso waterfall.GetPixel(100, newest).R < 50)
                  End Sub)
             Assert.Contains(seen(0), lines)
-            Assert.Equal({"38.70000", "-9.14000", "430.000", "440.000"}, seen.Skip(1).Take(4))
+            Assert.Equal({"38.70000", "-9.14000", "433.400", "434.400"}, seen.Skip(1).Take(4))
             Assert.InRange(Val(seen(5)), -21, -19)
             Assert.InRange(CInt(seen(6)), 3, 100)
         End Using
