@@ -29,7 +29,7 @@ Public Class DisplayTests
                  Assert.Equal("-90 dB", f.Label34.Text)
                  ' 0 to -90 dB: -32 dBm is row 178.
                  Assert.InRange(RowsIn(Picture(f.PictureBox1), 392, LiveColour).Min, 174, 182)
-                 ClickAfter(500, f.Button45)
+                 InTurn(500, Sub() f.Button45.PerformClick())
                  Sweep(f, 800)
                  Assert.Equal("-30", f.Label33.Text)
                  ' The lowest level of the sweep counts the second channel of the answer too (zero here).

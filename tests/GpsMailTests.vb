@@ -122,18 +122,6 @@ Public Class GpsMailTests
         Pump(700)
     End Sub
 
-    ''' <summary>Runs the steps in turn, each the given time after the last one ended, from inside a running loop.</summary>
-    Private Sub InTurn(ByVal milliseconds As Integer, ByVal ParamArray steps() As Action)
-        Dim pending As New Queue(Of Action)(steps)
-        Dim t As New System.Windows.Forms.Timer With {.Interval = milliseconds}
-        AddHandler t.Tick, Sub()
-                               t.Stop()
-                               pending.Dequeue()()
-                               If pending.Count > 0 Then t.Start() Else t.Dispose()
-                           End Sub
-        t.Start()
-    End Sub
-
     ' The receiver moves half a minute of latitude north a second. The log runs while the sweep
     ' does, and the receiver is read twice during it.
     <Fact>
@@ -178,20 +166,14 @@ Public Class GpsMailTests
         End Using
     End Sub
 
-    ''' <summary>Starts the program and reads the receiver.</summary>
-    Private Function ReadReceiver(ByVal gps As Gps) As TorveTix.Form1
-        Dim f = StartProgram()
-        OnUi(Sub() UseReceiver(f, gps))
-        Return f
-    End Function
-
     ' A northern and eastern position, and a southern and western one (shown negative).
     <Theory>
     <InlineData("48.1173", "11.516667", ",4807.038,N,01131.000,E,", "48.11730", "11.51667")>
     <InlineData("-33.8568", "-151.2093", ",3351.408,S,15112.558,W,", "-33.85680", "-151.20930")>
     Public Sub GpsPositionAndTimeAreShownAndTheSavedPositionAndPortAreReloaded(ByVal latitude As String, ByVal longitude As String, ByVal sent As String, ByVal shownLatitude As String, ByVal shownLongitude As String)
         Using gps As New Gps(latitude, longitude)
-            Dim f = ReadReceiver(gps)
+            Dim f = StartProgram()
+            OnUi(Sub() UseReceiver(f, gps))
             OnUi(Sub()
                      Assert.StartsWith("$GPGGA,", f.Label75.Text)
                      Assert.Contains(sent, f.Label75.Text)

@@ -130,13 +130,17 @@ Public Module Harness
         End While
     End Sub
 
-    ''' <summary>Presses the button after the given time, from inside a running loop's DoEvents.</summary>
-    Public Sub ClickAfter(ByVal milliseconds As Integer, ByVal button As Button)
+    ''' <summary>
+    ''' Runs the steps in turn, each the given time after the last one ended, from inside a
+    ''' running loop's DoEvents.
+    ''' </summary>
+    Public Sub InTurn(ByVal milliseconds As Integer, ByVal ParamArray steps() As Action)
+        Dim pending As New Queue(Of Action)(steps)
         Dim t As New System.Windows.Forms.Timer With {.Interval = milliseconds}
         AddHandler t.Tick, Sub()
                                t.Stop()
-                               t.Dispose()
-                               button.PerformClick()
+                               pending.Dequeue()()
+                               If pending.Count > 0 Then t.Start() Else t.Dispose()
                            End Sub
         t.Start()
     End Sub
