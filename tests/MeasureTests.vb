@@ -182,7 +182,9 @@ Public Class MeasureTests
                      f.HScrollBar1.Value = 50
                      Dim rows = CInt(GetField(f, "m"))
                      Dim later = New System.Windows.Forms.Timer With {.Interval = 1000}
+                     ' Stop is pressed in the pause between sweeps, where Play looks for it.
                      AddHandler later.Tick, Sub()
+                                               If Not f.Timer1.Enabled Then later.Interval = 5 : Return
                                                later.Dispose()
                                                seen = {f.Button50.Text, f.Label71.Text, f.Label72.Text, f.TextBox1.Text, f.TextBox2.Text, f.TextBox66.Text, CStr((CInt(GetField(f, "m")) - rows + 101) Mod 101)}
                                                f.Button51.PerformClick()
