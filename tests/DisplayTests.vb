@@ -112,7 +112,7 @@ Public Class DisplayTests
              End Sub)
     End Sub
 
-    ' Job 6 with issue 10's slip 4: on the mirrored view a point marker stays where it was clicked.
+    ' Job 6: on the mirrored view (negative waterfall size) a point marker stays where it was clicked.
     <Fact>
     Public Sub PointMarkerOnTheMirroredViewStaysWhereClicked()
         Dim f = SweepFrom430To440(board, 600, Sub(form) form.TextBox7.Text = "-500")
