@@ -258,7 +258,7 @@ Partial Public Class Form1
 
         Dim path As String
 
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         path = SaveFileDialog1.FileName
 

@@ -189,7 +189,7 @@ Partial Public Class Form1
         OpenFileDialog3.FileName = ""
         OpenFileDialog3.ShowDialog()
         Dim filenames2 = OpenFileDialog3.FileName
-        If filenames2 = "" Then Exit Sub
+        If filenames2 = "" Then logger_play = False : GroupBox3.Enabled = True : GroupBox9.Enabled = True : Exit Sub
         Button50.Text = "Playing..."
         ' The file is reopened and replayed from the start until Stop clears logger_play.
         Do While logger_play
@@ -288,6 +288,7 @@ Partial Public Class Form1
                 ' A negative TextBox7 value selects the inverted waterfall.
                 If Val(TextBox7.Text) < 0 Then draw_waterfallInverted() Else draw_waterfall()
             Loop
+            sr.Close()
         Loop
         GroupBox3.Enabled = True
         GroupBox9.Enabled = True
@@ -402,6 +403,7 @@ Partial Public Class Form1
             End If
             i = i + 1
         End While
+        sr2.Close()
         Dim myMap As New GoogleMapHelper(WebBrowser1, tpoint2)
         myMap.loadMap()
     End Sub

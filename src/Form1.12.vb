@@ -135,9 +135,12 @@ Partial Public Class Form1
     Private Sub Button63_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button63.Click
         If Button63.Text = "Open Trigger Mask Editor" Then
             ListBox2.Visible = False
-            ' The editor draws on a copy, so strokes never touch bmp itself.
+            ' The editor draws on a copy, so strokes never touch bmp itself. A new session starts
+            ' with no stroke open.
             bmp3 = bmp.Clone
+            If grafico3 IsNot Nothing Then grafico3.Dispose()
             grafico3 = Graphics.FromImage(bmp3)
+            mouse_y_down = -1 : mouse_y_up = -1
             PictureBox8.Image = bmp3
             PictureBox8.Visible = True
             Button64.Visible = True
@@ -185,7 +188,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Button64_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button64.Click
-        SaveFileDialog1.ShowDialog()
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Dim file_name As String = SaveFileDialog1.FileName
 
         If file_name = "" Then Exit Sub
@@ -197,7 +200,9 @@ Partial Public Class Form1
 
     Private Sub Button65_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button65.Click
         bmp3 = bmp.Clone
+        grafico3.Dispose()
         grafico3 = Graphics.FromImage(bmp3)
+        mouse_y_down = -1 : mouse_y_up = -1
         PictureBox8.Image = bmp3
         ' Resetting the stroke starts here stops the first new stroke from joining a point drawn
         ' on the discarded image.
@@ -259,7 +264,7 @@ Partial Public Class Form1
             myMail.From = New System.Net.Mail.MailAddress(TextBox71.Text)
 
             myMail.Subject = "WELNEFEN Simple Spectrum Analyser - TRIGGER ALARM!"
-            myMail.Body = "An alarm was triggered:" & Chr(13) & Chr(10) & alarm_message
+            myMail.Body = "An alarm was triggered:<br/>" & alarm_message
             myMail.IsBodyHtml = True
 
             With myMail
@@ -287,6 +292,8 @@ Partial Public Class Form1
             SMTP.EnableSsl = True
             On Error Resume Next
             SMTP.Send(myMail)
+            ' Disposing the mail closes alarm.png, which the next alarm writes again.
+            myMail.Dispose()
             alarm_timeout = True
             Timer5.Enabled = True
         End If
@@ -368,7 +375,7 @@ Partial Public Class Form1
             ' MHz are turned into a whole number of kHz padded to seven digits, one digit per
             ' label with Label23 the most significant. "145.5 MHz" gives 145500 and then
             ' "0145500". A value of eight or more digits shows only its first seven.
-            qrg = Trim(Str(Int(Val(qrg) * 1000)))
+            qrg = Trim(Str(Int(Val(qrg) * 1000 + 0.5)))
             While Len(qrg) < 7
                 qrg = "0" & qrg
             End While
@@ -406,7 +413,7 @@ Partial Public Class Form1
     Private Sub Button74_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button74.Click
         Dim qrg As String = Button74.Text
         If CheckBox8.Checked = False Then
-            qrg = Trim(Str(Int(Val(qrg) * 1000)))
+            qrg = Trim(Str(Int(Val(qrg) * 1000 + 0.5)))
             While Len(qrg) < 7
                 qrg = "0" & qrg
             End While
@@ -439,7 +446,7 @@ Partial Public Class Form1
     Private Sub Button75_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button75.Click
         Dim qrg As String = Button75.Text
         If CheckBox8.Checked = False Then
-            qrg = Trim(Str(Int(Val(qrg) * 1000)))
+            qrg = Trim(Str(Int(Val(qrg) * 1000 + 0.5)))
             While Len(qrg) < 7
                 qrg = "0" & qrg
             End While
@@ -472,7 +479,7 @@ Partial Public Class Form1
     Private Sub Button76_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button76.Click
         Dim qrg As String = Button76.Text
         If CheckBox8.Checked = False Then
-            qrg = Trim(Str(Int(Val(qrg) * 1000)))
+            qrg = Trim(Str(Int(Val(qrg) * 1000 + 0.5)))
             While Len(qrg) < 7
                 qrg = "0" & qrg
             End While
@@ -505,7 +512,7 @@ Partial Public Class Form1
     Private Sub Button77_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button77.Click
         Dim qrg As String = Button77.Text
         If CheckBox8.Checked = False Then
-            qrg = Trim(Str(Int(Val(qrg) * 1000)))
+            qrg = Trim(Str(Int(Val(qrg) * 1000 + 0.5)))
             While Len(qrg) < 7
                 qrg = "0" & qrg
             End While

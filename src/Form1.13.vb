@@ -11,10 +11,10 @@ Partial Public Class Form1
         auxS = Button78.Text
         If CheckBox8.Checked = False Then
             ' Val reads the leading number of the text and stops at the unit, so "145.500 MHz"
-            ' gives 145.5. Multiplied by 1000 and truncated by Int, that is 145500 kHz. Str puts a
+            ' gives 145.5. Multiplied by 1000 and rounded, that is 145500 kHz. Str puts a
             ' leading space before a positive number; Trim removes it so the length count below
             ' sees only digits.
-            auxS = Trim(Str(Int(Val(auxS) * 1000)))
+            auxS = Trim(Str(Int(Val(auxS) * 1000 + 0.5)))
             ' Left-pad with zeros to seven digits so each label gets one digit position: 145500
             ' becomes "0145500". Seven digits hold kHz values up to 9999999, which is below 10000
             ' MHz.
@@ -79,7 +79,7 @@ Partial Public Class Form1
         Dim auxS As String
         auxS = Button79.Text
         If CheckBox8.Checked = False Then
-            auxS = Trim(Str(Int(Val(auxS) * 1000)))
+            auxS = Trim(Str(Int(Val(auxS) * 1000 + 0.5)))
             While Len(auxS) < 7
                 auxS = "0" & auxS
             End While
@@ -123,7 +123,7 @@ Partial Public Class Form1
         Dim auxS As String
         auxS = Button80.Text
         If CheckBox8.Checked = False Then
-            auxS = Trim(Str(Int(Val(auxS) * 1000)))
+            auxS = Trim(Str(Int(Val(auxS) * 1000 + 0.5)))
             While Len(auxS) < 7
                 auxS = "0" & auxS
             End While
@@ -167,7 +167,7 @@ Partial Public Class Form1
         Dim auxS As String
         auxS = Button81.Text
         If CheckBox8.Checked = False Then
-            auxS = Trim(Str(Int(Val(auxS) * 1000)))
+            auxS = Trim(Str(Int(Val(auxS) * 1000 + 0.5)))
             While Len(auxS) < 7
                 auxS = "0" & auxS
             End While
@@ -211,7 +211,7 @@ Partial Public Class Form1
         Dim auxS As String
         auxS = Button82.Text
         If CheckBox8.Checked = False Then
-            auxS = Trim(Str(Int(Val(auxS) * 1000)))
+            auxS = Trim(Str(Int(Val(auxS) * 1000 + 0.5)))
             While Len(auxS) < 7
                 auxS = "0" & auxS
             End While
@@ -255,7 +255,7 @@ Partial Public Class Form1
         Dim auxS As String
         auxS = Button83.Text
         If CheckBox8.Checked = False Then
-            auxS = Trim(Str(Int(Val(auxS) * 1000)))
+            auxS = Trim(Str(Int(Val(auxS) * 1000 + 0.5)))
             While Len(auxS) < 7
                 auxS = "0" & auxS
             End While
@@ -299,7 +299,7 @@ Partial Public Class Form1
         Dim auxS As String
         auxS = Button84.Text
         If CheckBox8.Checked = False Then
-            auxS = Trim(Str(Int(Val(auxS) * 1000)))
+            auxS = Trim(Str(Int(Val(auxS) * 1000 + 0.5)))
             While Len(auxS) < 7
                 auxS = "0" & auxS
             End While
@@ -343,7 +343,7 @@ Partial Public Class Form1
         Dim auxS As String
         auxS = Button85.Text
         If CheckBox8.Checked = False Then
-            auxS = Trim(Str(Int(Val(auxS) * 1000)))
+            auxS = Trim(Str(Int(Val(auxS) * 1000 + 0.5)))
             While Len(auxS) < 7
                 auxS = "0" & auxS
             End While
@@ -387,7 +387,7 @@ Partial Public Class Form1
         Dim auxS As String
         auxS = Button86.Text
         If CheckBox8.Checked = False Then
-            auxS = Trim(Str(Int(Val(auxS) * 1000)))
+            auxS = Trim(Str(Int(Val(auxS) * 1000 + 0.5)))
             While Len(auxS) < 7
                 auxS = "0" & auxS
             End While
@@ -431,7 +431,7 @@ Partial Public Class Form1
         Dim auxS As String
         auxS = Button87.Text
         If CheckBox8.Checked = False Then
-            auxS = Trim(Str(Int(Val(auxS) * 1000)))
+            auxS = Trim(Str(Int(Val(auxS) * 1000 + 0.5)))
             While Len(auxS) < 7
                 auxS = "0" & auxS
             End While
@@ -475,7 +475,7 @@ Partial Public Class Form1
         Dim auxS As String
         auxS = Button88.Text
         If CheckBox8.Checked = False Then
-            auxS = Trim(Str(Int(Val(auxS) * 1000)))
+            auxS = Trim(Str(Int(Val(auxS) * 1000 + 0.5)))
             While Len(auxS) < 7
                 auxS = "0" & auxS
             End While

@@ -388,13 +388,13 @@ Partial Public Class Form1
         Dim f As String = Form3.Label1.Text
         If f <> "CANCEL" Then
             If InStr(f, " MHz") > 0 Then
-                TextBox82.Text = Format(Val(f), "0.000")
+                TextBox82.Text = Replace(Format(Val(f), "0.000"), ",", ".")
             Else
                 If InStr(f, " KHz") > 0 Then
-                    TextBox82.Text = Format(Val(f) / 1000.0, "0.000")
+                    TextBox82.Text = Replace(Format(Val(f) / 1000.0, "0.000"), ",", ".")
                 Else
                     If InStr(f, " Hz") > 0 Then
-                        TextBox82.Text = Format(Val(f) / 1000000.0, "0.000")
+                        TextBox82.Text = Replace(Format(Val(f) / 1000000.0, "0.000"), ",", ".")
                     End If
                 End If
             End If

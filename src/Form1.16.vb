@@ -201,13 +201,14 @@ Partial Public Class Form1
         Dim ratiox As Single = 1000 / ((max_freq - min_freq) * 5)
         grafico4.Clear(Color.Black)
 
-        ' The bands go from 5th to fundamental, each with a lower top edge. Later bands paint over
-        ' earlier ones, so the fundamental ends up in front.
-        grafico4.FillRectangle(pinkbrush, min_freq * 5 * ratiox, 40, max_freq * 5 * ratiox, 200)
-        grafico4.FillRectangle(yellowbrush, min_freq * 4 * ratiox, 60, max_freq * 4 * ratiox, 200)
-        grafico4.FillRectangle(orangebrush, min_freq * 3 * ratiox, 80, max_freq * 3 * ratiox, 200)
-        grafico4.FillRectangle(redbrush, min_freq * 2 * ratiox, 100, max_freq * 2 * ratiox, 200)
-        grafico4.FillRectangle(whitebrush, min_freq * 1 * ratiox, 120, max_freq * 1 * ratiox, 200)
+        ' The bands go from 5th to fundamental, each with a lower top edge, and band n runs from n
+        ' times min to n times max. Later bands paint over earlier ones, so the fundamental ends
+        ' up in front.
+        grafico4.FillRectangle(pinkbrush, min_freq * 5 * ratiox, 40, (max_freq - min_freq) * 5 * ratiox, 200)
+        grafico4.FillRectangle(yellowbrush, min_freq * 4 * ratiox, 60, (max_freq - min_freq) * 4 * ratiox, 200)
+        grafico4.FillRectangle(orangebrush, min_freq * 3 * ratiox, 80, (max_freq - min_freq) * 3 * ratiox, 200)
+        grafico4.FillRectangle(redbrush, min_freq * 2 * ratiox, 100, (max_freq - min_freq) * 2 * ratiox, 200)
+        grafico4.FillRectangle(whitebrush, min_freq * 1 * ratiox, 120, (max_freq - min_freq) * 1 * ratiox, 200)
 
         For x = 1 To 1000
             grafico4.DrawLine(cor_verde, x, 180 + 0 - (Rnd() * 20), x, 200 + 0)
@@ -253,6 +254,7 @@ Partial Public Class Form1
         grafico4.DrawString("5", New Font("Tahoma", 10), pinkbrush, New Point(freq * 5, 10))
 
         PictureBox10.Image = bmp4
+        blackbrush.Dispose() : bluebrush.Dispose() : redbrush.Dispose() : orangebrush.Dispose() : yellowbrush.Dispose() : pinkbrush.Dispose() : whitebrush.Dispose()
         ' Generator running: resend the same "f"-prefixed, padded frequency as Button107.
         If Button107.Enabled = 0 Then
             Dim cmd() As Byte = {143, 120}
@@ -387,7 +389,8 @@ Partial Public Class Form1
         Dim filenamee As String
         Dim yvalue As String
         OpenFileDialog5.FileName = ""
-        OpenFileDialog5.ShowDialog()
+        ' A cancelled dialog adds no trace.
+        If OpenFileDialog5.ShowDialog() <> DialogResult.OK Then Exit Sub
         yvalue = InputBox("What is the dBm value of this trace?")
         error_map_size_y += 1
         Me.ListBox5.Items.Add(yvalue)
@@ -415,6 +418,7 @@ Partial Public Class Form1
                         error_map_size_y = 0
                         errormapyvalue = ""
                         MsgBox("Please add traces to the error map")
+                        s1.Close()
                         Exit Sub
                     End If
                 End If
@@ -432,6 +436,7 @@ Partial Public Class Form1
                     error_map_size_y = 0
                     errormapyvalue = ""
                     MsgBox("Please add traces to the error map")
+                    s1.Close()
                     Exit Sub
                 End If
             End If

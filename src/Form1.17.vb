@@ -30,7 +30,7 @@ Partial Public Class Form1
 
         ' Val returns 0 for text that is not a number, so such input skips everything through the
         ' sin > 0 check.
-        Dim s As String = Val(InputBox("Enter the length Of your cable In meter", "Calculation Of v/c"))
+        Dim s As String = InputBox("Enter the length Of your cable In meter", "Calculation Of v/c")
         s = Replace(s, ",", ".")
         Dim sin As Single
         sin = Val(s)

@@ -81,7 +81,7 @@ Partial Public Class Form1
 
 
     Dim total_satellite As Integer = 0
-    Dim satellite_id As Integer = 0
+    Dim satellite_id As Integer = -1
 
     Public Sub New()
         InitializeComponent()
@@ -158,7 +158,7 @@ Partial Public Class Form1
             Next
 
         Else
-            satellite_id = 0
+            satellite_id = -1
             satellite_found = "No satellite match"
 
 
@@ -196,9 +196,9 @@ Partial Public Class Form1
 
             Dim objReader As New IO.StreamReader(Application.StartupPath & "\transponder_lists\" & afile.Name)
 
-            ' Reads until the section header; the line right after it must carry the orbital
-            ' position.
-            Do While (temp <> "[SATTYPE]")
+            ' Reads until the section header, or to the end of a file that has none; the line right
+            ' after it must carry the orbital position.
+            Do While (temp <> "[SATTYPE]") And Not objReader.EndOfStream
                 temp = objReader.ReadLine()
             Loop
 
@@ -230,7 +230,7 @@ Partial Public Class Form1
             transponder_list(0, start_s + 6) = temp & dir_code & " R - C Band"
             transponder_list(0, start_s + 7) = temp & dir_code & " L - C Band"
 
-            Do While (temp <> "[DVB]")
+            Do While (temp <> "[DVB]") And Not objReader.EndOfStream
                 temp = objReader.ReadLine()
             Loop
 

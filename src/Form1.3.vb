@@ -105,6 +105,7 @@ Partial Public Class Form1
                 ' entry 0, so colormap needs 256 entries.
                 myp = New Pen(colormap(255 - yline * 255 / 500))
                 grafico.DrawLine(myp, 1, yline, 3, yline)
+                myp.Dispose()
                 yline += 1
             Loop Until yline > 500
             'Alarm
@@ -457,7 +458,7 @@ Partial Public Class Form1
                                 transponder(trans_count) = transponder_start + (transponder_stop - transponder_start) / 2
                                 'Chack if the transponder is a Satellite signal
                                 Dim satellite_signal_found As Boolean = False
-                                If satellite_id <> 0 Then
+                                If satellite_id >= 0 Then
                                     Dim satellite_signal As Integer = 0
                                     ' The centre is turned into whole MHz without the TextBox7
                                     ' offset. It is then matched within ±sensitivity against
@@ -625,10 +626,11 @@ Partial Public Class Form1
 
                 End If
 
+                msolid1.Dispose() : msolid2.Dispose() : msolid3.Dispose() : msolid4.Dispose() : msolid5.Dispose() : msolid6.Dispose() : msolid7.Dispose()
                 x = x + 1000 / steps
                 ti += 1
-                If ti > Val(ComboBox8.Text) Then
-                    Exit Sub
+                If ti >= Val(ComboBox8.Text) Then
+                    Exit For
                 End If
             Next
             save_trace = 0 'se save_trace ha individuato un tracciato lo salva e rimane uguale a zero dal secondo passaggio su
@@ -764,12 +766,12 @@ Partial Public Class Form1
             ' m1, m2, mdbm1 and mdbm2 keep their last values when no point matched a marker this
             ' draw. TextBox3 is the difference of the two rounded readings.
             grafico.DrawString("1", New Font("Tahoma", 11), Brushes.Red, New Point(marker - 5, m1 - 25))
-            TextBox21.Text = Format(mdbm1, "#0.0")
+            TextBox21.Text = Replace(Format(mdbm1, "#0.0"), ",", ".")
             grafico.DrawArc(cor_vermelho, marker - 4, m1 - 4, 8, 8, 0, 360)
             grafico.DrawString("2", New Font("Tahoma", 11), Brushes.Orange, New Point(marker1 - 5, m2 - 25))
-            TextBox9.Text = Format(mdbm2, "#0.0")
+            TextBox9.Text = Replace(Format(mdbm2, "#0.0"), ",", ".")
             grafico.DrawArc(cor_laranja, marker1 - 4, m2 - 4, 8, 8, 0, 360)
-            TextBox3.Text = Format(Val(TextBox9.Text) - Val(TextBox21.Text), "#0.0")
+            TextBox3.Text = Replace(Format(Val(TextBox9.Text) - Val(TextBox21.Text), "#0.0"), ",", ".")
 
             'alarm on screen
             If trigger_active And alarm Then
@@ -893,8 +895,8 @@ Partial Public Class Form1
 
                 x = x + 1000 / steps
                 ti += 1
-                If ti > Val(ComboBox8.Text) Then
-                    Exit Sub
+                If ti >= Val(ComboBox8.Text) Then
+                    Exit For
                 End If
             Next
 
@@ -913,12 +915,12 @@ Partial Public Class Form1
             End If
 
             grafico2.DrawString("1", New Font("Tahoma", 11), Brushes.Red, New Point(marker - 5, m1 - 25))
-            TextBox21.Text = Format(mdbm1, "#0.0")
+            TextBox21.Text = Replace(Format(mdbm1, "#0.0"), ",", ".")
             grafico2.DrawArc(cor_vermelho, marker - 4, m1 - 4, 8, 8, 0, 360)
             grafico2.DrawString("2", New Font("Tahoma", 11), Brushes.Orange, New Point(marker1 - 5, m2 - 25))
-            TextBox9.Text = Format(mdbm2, "#0.0")
+            TextBox9.Text = Replace(Format(mdbm2, "#0.0"), ",", ".")
             grafico2.DrawArc(cor_laranja, marker1 - 4, m2 - 4, 8, 8, 0, 360)
-            TextBox3.Text = Format(Val(TextBox9.Text) - Val(TextBox21.Text), "#0.0")
+            TextBox3.Text = Replace(Format(Val(TextBox9.Text) - Val(TextBox21.Text), "#0.0"), ",", ".")
             PictureBox2.Image = bmp2
 
             'LOG Marker
@@ -944,8 +946,9 @@ Partial Public Class Form1
             SaveFileDialog3.Filter = "Text documents (.csv)|*.csv"
             SaveFileDialog3.ShowDialog()
             FileToSaveAs4 = SaveFileDialog3.FileName
-            ' Rows are turned back into dB with the normal 500-pixel scale.
-            Dim mult1 As Single = -500 / (dbmax - dbmin)
+            ' Rows are turned back into dB with the scale the frame drew with: 500 pixels, or 100 in
+            ' the full-screen waterfall.
+            Dim mult1 As Single = IIf(waterfall_full_screen, -100, -500) / (dbmax - dbmin)
             Dim separators As String
             If Form7.RadioButton10.Checked = True Then
                 separators = ","
@@ -998,10 +1001,13 @@ Partial Public Class Form1
                     objWriter4.Close()
                 Else
                     Dim objWriter4 As New System.IO.StreamWriter(FileToSaveAs4)
-                    objWriter4.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported SWR Trace on " & Now)
-                    objWriter4.WriteLine("Frequency" & separators & "SWR")
+                    objWriter4.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported " & IIf(Form6.CheckBox2.Checked, "Impedance", "SWR") & " Trace on " & Now)
+                    objWriter4.WriteLine("Frequency" & separators & IIf(Form6.CheckBox2.Checked, "Ohm", "SWR"))
                     For f As Integer = 0 To trace6.Count - 1
-                        If Form6.RadioButton17.Checked Then
+                        If Form6.CheckBox2.Checked Then
+                            ' This inverts the impedance plot, 2 pixels per ohm up from row 500.
+                            objWriter4.WriteLine(Str((trace6(f).X * ((Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000)) + Val(TextBox1.Text)) & separators & Str((500 - trace6(f).Y) / 2))
+                        ElseIf Form6.RadioButton17.Checked Then
                             ' This inverts the SWR plot, 100 or 10 pixels per unit up from row
                             ' 550.
                             objWriter4.WriteLine(Str((trace6(f).X * ((Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000)) + Val(TextBox1.Text)) & separators & Str((550 - trace6(f).Y) / 100))

@@ -107,6 +107,7 @@ Partial Public Class Form1
             Do
                 zx = New Pen(colormap(255 - uu * 255 / 500))
                 grafico.DrawLine(zx, 1, uu, 3, uu)
+                zx.Dispose()
                 uu = uu + 1
             Loop Until uu > 500
 
@@ -358,7 +359,7 @@ Partial Public Class Form1
                         If swr_marker(k) > 0 And Math.Abs(swr_marker(k) - (1000 - x)) <= 1000 / steps / 2 Then
                             swr_marker(k) = 1000 - x
                             If Form6.CheckBox2.Checked = True Then
-                                grafico.DrawString(Format(Val(TextBox1.Text) + (1000 - x) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000, "0.000") & " MHz", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 30))
+                                grafico.DrawString(Format(Val(TextBox1.Text) + x * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000, "0.000") & " MHz", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 30))
                                 If Form6.RadioButton20.Checked = True Then
                                     grafico.DrawString(Format(((1 + (10 ^ (-trace55 / 20))) / (1 - (10 ^ (-trace55 / 20))) * 75 - 75), "0.0") & " Ohm", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 20))
                                 Else
@@ -367,7 +368,7 @@ Partial Public Class Form1
                                 grafico.DrawArc(cor_vermelho, 1000 - x - 4, trace6(n).Y - 4, 8, 8, 0, 360)
                             Else
 
-                                grafico.DrawString(Format(Val(TextBox1.Text) + (1000 - x) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000, "0.000") & " MHz", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 30))
+                                grafico.DrawString(Format(Val(TextBox1.Text) + x * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000, "0.000") & " MHz", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 30))
                                 grafico.DrawString(Format((1 + (10 ^ (-trace55 / 20))) / (1 - (10 ^ (-trace55 / 20))), "0.0") & " SWR", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 20))
                                 grafico.DrawArc(cor_vermelho, 1000 - x - 4, trace6(n).Y - 4, 8, 8, 0, 360)
 
@@ -482,13 +483,13 @@ Partial Public Class Form1
                                 transponder(trans_count) = count + (min - count) / 2
 
                                 Dim satellite_found As Boolean = False
-                                If satellite_id <> 0 Then
+                                If satellite_id >= 0 Then
                                     Dim transpon As Integer = 0
                                     ' The centre frequency is truncated to whole MHz and matches a
                                     ' list entry if it lies within plus or minus sensitivity of
                                     ' it. The list for satellite_id is searched only when entry 0
                                     ' is non-empty, and entries 1 to 150 are checked. satellite_id
-                                    ' 0 skips the lookup.
+                                    ' -1 (no match) skips the lookup.
                                     transpon = Int(Val(TextBox1.Text) + transponder(trans_count) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000)
 
                                     If transponder_list(0, satellite_id) <> "" Then
@@ -689,10 +690,11 @@ Partial Public Class Form1
 
                 End If
 
+                br.Dispose() : bg.Dispose() : bb.Dispose() : bp.Dispose() : bc.Dispose() : bb2.Dispose() : bw.Dispose()
                 x = x + 1000 / steps
                 n = n + 1
-                ' Returns early and skips the rest of the frame, leaving save_trace set.
-                If n > Val(ComboBox8.Text) Then Exit Sub
+                ' The trace arrays hold ComboBox8 points; a sweep of more points ends the loop there.
+                If n >= Val(ComboBox8.Text) Then Exit For
             Next i
             ' Capture requests are one-shot and are cleared once all points are stored.
             save_trace = 0
@@ -851,13 +853,13 @@ Partial Public Class Form1
             ' m1 and mdbm1 keep their earlier values when no point lay within one step of the
             ' marker.
             grafico.DrawString("1", New Font("Tahoma", 11), Brushes.Red, New Point(1000 - marker - 5, m1 - 25))
-            TextBox21.Text = Format(mdbm1, "#0.0")
+            TextBox21.Text = Replace(Format(mdbm1, "#0.0"), ",", ".")
             grafico.DrawArc(cor_vermelho, 1000 - marker - 4, m1 - 4, 8, 8, 0, 360)
 
 
             grafico.DrawString("2", New Font("Tahoma", 11), Brushes.Orange, New Point(1000 - marker1 - 5, m2 - 25))
 
-            TextBox9.Text = Format(mdbm2, "#0.0")
+            TextBox9.Text = Replace(Format(mdbm2, "#0.0"), ",", ".")
 
             grafico.DrawArc(cor_laranja, 1000 - marker1 - 4, m2 - 4, 8, 8, 0, 360)
 
@@ -995,7 +997,7 @@ Partial Public Class Form1
 
                 x = x + 1000 / steps
                 n = n + 1
-                If n > Val(ComboBox8.Text) Then Exit Sub
+                If n >= Val(ComboBox8.Text) Then Exit For
             Next i
             grafico2.SmoothingMode = SmoothingMode.AntiAlias
             If Button21.BackColor <> Color.Gray Then
@@ -1044,8 +1046,9 @@ Partial Public Class Form1
 
         End If
 
-        ' Export writes the trace arrays as this frame left them. Y is turned back into dB with
-        ' the 500-px scale of the main view.
+        ' Export writes the trace arrays as this frame left them, from the start frequency up: X
+        ' holds the mirrored column. Y is turned back into dB with the scale the frame drew with,
+        ' 500 px in the main view and 100 px in the full-screen waterfall.
         If export_trace = True Then
             Form7.ShowDialog()
             export_trace = False
@@ -1056,7 +1059,7 @@ Partial Public Class Form1
             s.Filter = "Text documents (.csv)|*.csv"
             s.ShowDialog()
             LogFileToSaveAs554 = s.FileName
-            Dim scaley As Single = -500 / (dbmax - dbmin)
+            Dim scaley As Single = IIf(waterfall_full_screen, -100, -500) / (dbmax - dbmin)
             Dim delim As String
             If Form7.RadioButton10.Checked = True Then
                 delim = ","
@@ -1072,7 +1075,7 @@ Partial Public Class Form1
                 LogFile2.WriteLine("Frequency" & delim & "dBm")
                 For lk = 0 To trace1.Count - 1
 
-                    LogFile2.WriteLine(Str(trace1(lk).X * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace1(lk).Y / scaley + dbmax))
+                    LogFile2.WriteLine(Str((1000 - trace1(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace1(lk).Y / scaley + dbmax))
 
                 Next
                 LogFile2.Close()
@@ -1082,7 +1085,7 @@ Partial Public Class Form1
                     LogFile2.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported MIN Trace on " & Now)
                     LogFile2.WriteLine("Frequency" & delim & "dBm")
                     For lk = 0 To trace2.Count - 1
-                        LogFile2.WriteLine(Str(trace2(lk).X * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace2(lk).Y / scaley + dbmax))
+                        LogFile2.WriteLine(Str((1000 - trace2(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace2(lk).Y / scaley + dbmax))
 
 
                     Next
@@ -1093,7 +1096,7 @@ Partial Public Class Form1
                         LogFile2.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported MAX Trace on " & Now)
                         LogFile2.WriteLine("Frequency" & delim & "dBm")
                         For lk = 0 To trace3.Count - 1
-                            LogFile2.WriteLine(Str(trace3(lk).X * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace3(lk).Y / scaley + dbmax))
+                            LogFile2.WriteLine(Str((1000 - trace3(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace3(lk).Y / scaley + dbmax))
 
 
                         Next
@@ -1104,7 +1107,7 @@ Partial Public Class Form1
                             LogFile2.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported AVG Trace on " & Now)
                             LogFile2.WriteLine("Frequency" & delim & "dBm")
                             For lk = 0 To trace4.Count - 1
-                                LogFile2.WriteLine(Str(trace4(lk).X * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace4(lk).Y / scaley + dbmax))
+                                LogFile2.WriteLine(Str((1000 - trace4(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace4(lk).Y / scaley + dbmax))
 
 
                             Next
@@ -1116,22 +1119,25 @@ Partial Public Class Form1
                                     LogFile2.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported MATH Trace on " & Now)
                                     LogFile2.WriteLine("Frequency" & delim & "dBm")
                                     For lk = 0 To trace6.Count - 1
-                                        LogFile2.WriteLine(Str(trace6(lk).X * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace6(lk).Y / scaley + dbmax))
+                                        LogFile2.WriteLine(Str((1000 - trace6(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace6(lk).Y / scaley + dbmax))
 
 
                                     Next
                                     LogFile2.Close()
                                 Else
                                     Dim LogFile2 As StreamWriter = New StreamWriter(LogFileToSaveAs554)
-                                    LogFile2.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported SWR Trace on " & Now)
-                                    LogFile2.WriteLine("Frequency" & delim & "SWR")
+                                    LogFile2.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported " & IIf(Form6.CheckBox2.Checked, "Impedance", "SWR") & " Trace on " & Now)
+                                    LogFile2.WriteLine("Frequency" & delim & IIf(Form6.CheckBox2.Checked, "Ohm", "SWR"))
                                     For lk = 0 To trace6.Count - 1
-                                        If Form6.RadioButton17.Checked = True Then
+                                        If Form6.CheckBox2.Checked = True Then
+                                            ' Reverses the impedance plot, 2 px per ohm up from row 500.
+                                            LogFile2.WriteLine(Str((1000 - trace6(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str((500 - trace6(lk).Y) / 2))
+                                        ElseIf Form6.RadioButton17.Checked = True Then
                                             ' Reverses the SWR plot formula: row 427.8 gives (550
                                             ' - 427.8) / 100 = 1.222.
-                                            LogFile2.WriteLine(Str(trace6(lk).X * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str((550 - trace6(lk).Y) / 100))
+                                            LogFile2.WriteLine(Str((1000 - trace6(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str((550 - trace6(lk).Y) / 100))
                                         Else
-                                            LogFile2.WriteLine(Str(trace6(lk).X * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str((550 - trace6(lk).Y) / 10))
+                                            LogFile2.WriteLine(Str((1000 - trace6(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str((550 - trace6(lk).Y) / 10))
                                         End If
 
                                     Next

@@ -19,6 +19,7 @@ Partial Public Class Form1
             For i = 0 To 100
                 pen1(i) = New Pen(colormap(255 - i * 255 / 100))
                 grafico2.DrawLine(pen1(i), 1, i + 0, 3, i + 0)
+                pen1(i).Dispose()
             Next i
 
             wx = wx + 1
@@ -76,6 +77,7 @@ Partial Public Class Form1
 
                 Dim pen2 As New Pen(colormap(255 - y))
                 grafico2.DrawLine(pen2, x, m + 0, xn, m + 0)
+                pen2.Dispose()
 
                 x = x + 1000 / steps
 
@@ -142,6 +144,7 @@ Partial Public Class Form1
 
                 Dim pen2 As New Pen(colormap(255 - y))
                 grafico.DrawLine(pen2, x, m + 0, xn, m + 0)
+                pen2.Dispose()
 
                 x = x + 1000 / steps
 
@@ -177,6 +180,7 @@ Partial Public Class Form1
             For i = 0 To 100
                 pen1(i) = New Pen(colormap(255 - i * 255 / 100))
                 grafico2.DrawLine(pen1(i), 1, i + 0, 3, i + 0)
+                pen1(i).Dispose()
             Next i
 
             wx = wx + 1
@@ -223,6 +227,7 @@ Partial Public Class Form1
                 ' The mirrored x runs from 1000 down. The marker line and the legend are drawn
                 ' unmirrored.
                 grafico2.DrawLine(pen2, 1000 - x, m + 0, 1000 - xn, m + 0)
+                pen2.Dispose()
 
                 x = x + 1000 / steps
 
@@ -284,6 +289,7 @@ Partial Public Class Form1
 
                 Dim pen2 As New Pen(colormap(255 - y))
                 grafico.DrawLine(pen2, 1000 - x, m + 0, 1000 - xn, m + 0)
+                pen2.Dispose()
 
                 x = x + 1000 / steps
 
@@ -322,13 +328,13 @@ Partial Public Class Form1
 
         ' Val parses only "." as the decimal point and stops at the first character it cannot
         ' read.
-        min = Replace(min, ", ", ".")
-        max = Replace(max, ", ", ".")
+        min = Replace(min, ",", ".")
+        max = Replace(max, ",", ".")
 
         ' The format ".000" gives three decimals and no leading zero below 1, e.g. 0.5 shows as
         ' ".500".
-        TextBox25.Text = Replace(Format((Val(min) + Val(max)) / 2, ".000"), ", ", ".")
-        TextBox26.Text = Replace(Format(Val(max) - Val(min), ".000"), ", ", ".")
+        TextBox25.Text = Replace(Format((Val(min) + Val(max)) / 2, ".000"), ",", ".")
+        TextBox26.Text = Replace(Format(Val(max) - Val(min), ".000"), ",", ".")
         TextBox24.Text = Replace(Format((Val(max) - Val(min)) / Val(ComboBox8.Text), "0.000"), ",", ".")
 
         center = False

@@ -737,14 +737,14 @@ end_selection:
 
             ' The header line is skipped. Each line is split at its first three semicolons into a
             ' name and three fields, and the fourth field keeps any further semicolons. A line
-            ' with fewer than three semicolons makes InStr return 0, which gives Mid a negative
-            ' length.
+            ' with fewer than three semicolons, a blank one too, is no preset and is passed over.
             linea = objReader.ReadLine()
 
 
             Do While Not objReader.EndOfStream
                 'loops until end of file
                 linea = objReader.ReadLine
+                If UBound(Split(linea, ";")) < 3 Then Continue Do
 
                 presets(i, 0) = Mid(linea, 1, InStr(linea, ";") - 1)
                 linea = Mid(linea, InStr(linea, ";") + 1)

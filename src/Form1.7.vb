@@ -109,8 +109,9 @@ Partial Public Class Form1
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
-        ' No sweep starts while the other acquisition mode is running.
-        If Button33.Text = "STOP" Then Exit Sub
+        ' No sweep starts while another acquisition mode is running: the sweep generator, or a
+        ' power measurement (its button is disabled until the result is shown).
+        If Button33.Text = "STOP" Or Button34.Enabled = False Then Exit Sub
 
         ' DoEvents inside the loops lets this handler run again. A second click takes the Else
         ' branch, sets "START", and that ends the running While loop.
@@ -386,7 +387,7 @@ Partial Public Class Form1
                                                     Next
                                                 Next
 
-                                                t = t + 2 * steps_gain + 1
+                                                t = t + 2 * steps_gain
                                             End If
 
                                         End If
@@ -542,7 +543,7 @@ Partial Public Class Form1
                     Dim datos1 As Integer
 
 
-                    start_f = Int(Val(TextBox25.Text) * 1000 * 100 * freq_corrector)
+                    start_f = Int(Val(TextBox25.Text) * 1000 * 100 * freq_corrector + calibration)
 
                     c1 = start_f.ToString
 
@@ -624,11 +625,12 @@ Partial Public Class Form1
                             grafico.DrawString(Str(Int(db)) & "dB", New Font("Tahoma", 12), Brushes.DarkGray, New Point(10, (db - dbmax) * y_axis_grid))
 
                         Next
+                        myPen1.Dispose()
 
                         PictureBox1.Image = bmp
                         Application.DoEvents()
 
-                        If Button1.Text <> "STOP" Then Exit Sub
+                        If Button1.Text <> "STOP" Then CloseComPort() : Exit Sub
 
                     End While
 

@@ -201,7 +201,7 @@ Private Sub Button33_Click(ByVal sender As System.Object, ByVal e As System.Even
     step_freq = Val(TextBox18.Text)
     pause_freq = Val(TextBox19.Text)
     ' pause_freq becomes the timer interval in ms, which is why it is held to 10..10000.
-    If start_freq < min_freq Or start_freq > end_freq Or end_freq > max_freq Or end_freq < start_freq Or step_freq > end_freq - start_freq Or pause_freq < 10 Or pause_freq > 10000 Then MsgBox("Invalid parameters!", vbCritical) : Exit Sub
+    If start_freq < min_freq Or start_freq > end_freq Or end_freq > max_freq Or end_freq < start_freq Or step_freq <= 0 Or step_freq > end_freq - start_freq Or pause_freq < 10 Or pause_freq > 10000 Then MsgBox("Invalid parameters!", vbCritical) : Exit Sub
     Button33.Text = "STOP"
     current_freq = start_freq
 
@@ -220,9 +220,9 @@ Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventAr
     If Button1.Text = "STOP" Then Exit Sub
     If Button33.Text = "START" Then Exit Sub
     c = 0
-    ' current_freq is in MHz. Int(× 1000) gives kHz, the appended "000" makes it Hz, and the
+    ' current_freq is in MHz. Rounded × 1000 it gives kHz, the appended "000" makes it Hz, and the
     ' result is padded to 10 digits. For example, 433.92 MHz becomes "f0433920000".
-    c = Int(current_freq * 1000)
+    c = Int(current_freq * 1000 + 0.5)
     digits = Trim(Str(c)) + "000"
 
     While Len(digits) < 10
@@ -261,7 +261,7 @@ Private Sub Button34_Click(ByVal sender As System.Object, ByVal e As System.Even
     CloseComPort()
     start_freq = Val(TextBox23.Text)
     end_freq = Val(TextBox22.Text)
-    If start_freq < min_freq Or start_freq > end_freq Or end_freq > max_freq Or end_freq < start_freq Then MsgBox("Invalid parameters!", vbCritical) : Exit Sub
+    If start_freq < min_freq Or start_freq > end_freq Or end_freq > max_freq Or end_freq <= start_freq Then MsgBox("Invalid parameters!", vbCritical) : Exit Sub
     b2 = New Byte() {143, 120}
     ' DoEvents in the read loop lets clicks through. The button stays disabled until the result is
     ' shown, so a second measurement cannot start mid-read.
@@ -272,15 +272,15 @@ Private Sub Button34_Click(ByVal sender As System.Object, ByVal e As System.Even
     start_f = Int(start_freq * 1000 * 100 * freq_corrector + calibration)
     end_f = Int(end_freq * 1000 * 100 * freq_corrector + calibration)
 
-    steps = Val(ComboBox2.Text)
+    ' The count is held to 100..1000, as the board takes it; the reading and averaging below use
+    ' the same count.
+    steps = Math.Min(Math.Max(Val(ComboBox2.Text), 100), 1000)
     increment = Int((end_f - start_f) / steps)
 
     c1 = start_f.ToString
     c2 = increment.ToString
     c3 = steps.ToString
 
-    ' Only the count that is sent is held to 100..1000. steps, which the reading and averaging
-    ' below use, keeps the ComboBox2 value.
     If c3 < 100 Then c3 = 100
     If c3 > 1000 Then c3 = 1000
 

@@ -10,7 +10,11 @@ Public Class DataFileTests
 
     <Fact>
     Public Sub PresetListSetsStartStopAndLof()
-        Dim f = StartProgram()
+        ' A blank line and a line that is no preset, as an editor may leave them, are passed over.
+        Dim f = StartProgram(Sub(work)
+                                 Dim presets = Path.Combine(work, "presets.ini")
+                                 File.WriteAllLines(presets, File.ReadAllLines(presets).Concat({"", "no preset"}))
+                             End Sub)
         OnUi(Sub()
                  f.Button105.PerformClick()
                  Assert.Equal({"FM broadcast", "Ku low band IF"}, f.ListBox4.Items.Cast(Of String))
@@ -29,13 +33,30 @@ Public Class DataFileTests
                  Next
                  f.ListBox3.SelectedIndex = 0
                  Assert.Equal("66", f.TextBox83.Text)
-                 ' Marker 2 minus marker 1 is 10 MHz; a 12 m cable then gives v/c 80 %.
+                 ' Marker 2 minus marker 1 is 10 MHz; a 12.5 m cable, typed with a decimal comma,
+                 ' then gives v/c 83 %.
                  f.TextBox6.Text = "10"
-                 Answer("12", "OK", "Yes", "Test cable")
+                 Answer("12,5", "OK", "Yes", "Test cable")
                  f.Button102.PerformClick()
                  Assert.Equal(3, f.ListBox3.Items.Count)
              End Sub)
-        Assert.Equal("Test cable          ;80%", File.ReadAllLines("Reflectometer VoP.ini").Last())
+        Assert.Equal("Test cable          ;83%", File.ReadAllLines("Reflectometer VoP.ini").Last())
+    End Sub
+
+    ' A file of another kind in transponder_lists, with neither [SATTYPE] nor [DVB], is read to
+    ' its end and names no satellite.
+    <Fact>
+    Public Sub SatelliteListFolderWithAFileOfAnotherKindStillStarts()
+        Dim lists = Path.Combine(Application.StartupPath, "transponder_lists")
+        Directory.CreateDirectory(lists)
+        File.WriteAllLines(Path.Combine(lists, "notes.txt"), {"not a satellite list"})
+        Try
+            Dim started = Task.Run(Function() StartProgram())
+            Assert.True(started.Wait(20000), "the start did not end")
+            Assert.Equal(16, CInt(GetField(started.Result, "total_satellite")))
+        Finally
+            File.Delete(Path.Combine(lists, "notes.txt"))
+        End Try
     End Sub
 
     <Fact>

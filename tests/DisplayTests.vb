@@ -166,6 +166,43 @@ Public Class DisplayTests
             Assert.Equal(New Size(1000, 500), picture.Size)
             Assert.InRange(RowsIn(picture, 392, LiveColour).Min, 191, 199)
         End Using
+        ' Cancelled, the dialog writes nothing, not even under the name chosen before.
+        File.Delete(png)
+        OnUi(Sub()
+                 WhenDialogShown(Sub(dialog) CType(FileDialogField(dialog, "cancelButton"), Button).PerformClick())
+                 f.Button35.PerformClick()
+             End Sub)
+        Assert.False(File.Exists(png))
+    End Sub
+
+    ' Under a culture that writes a decimal comma the boxes keep the "." that Val reads back.
+    <Fact>
+    Public Sub UnderADecimalCommaCultureRangeSeekDistanceAndMarkerDifferenceKeepTheirDecimals()
+        Dim f = StartProgram()
+        OnUi(Sub()
+                 Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+                 Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                 Try
+                     f.TextBox1.Text = "430"
+                     f.TextBox2.Text = "440.5"
+                     Assert.Equal({"435.250", "10.500"}, {f.TextBox25.Text, f.TextBox26.Text})
+                     KeypadTests.Answer(Forms.Form3, "2", "5", "0", "KHz")
+                     Mouse(f.TextBox82, "MouseClick", MouseButtons.Left, 5, 5)
+                     Assert.Equal("0.250", f.TextBox82.Text)
+                     ' Marker 1 on raw 200 (-48.9 dBm), marker 2 on raw 209 (-47.2 dBm).
+                     Dim d = CType(GetField(f, "d"), Single(,))
+                     SetField(f, "steps", 500)
+                     For i = 0 To 499
+                         d(i * 4, 1) = If(i < 250, 200, 209)
+                     Next
+                     SetField(f, "marker", 100.0F)
+                     SetField(f, "marker1", 700.0F)
+                     Pump(400)
+                     Assert.Equal({"-48.9", "-47.2", "1.7"}, {f.TextBox21.Text, f.TextBox9.Text, f.TextBox3.Text})
+                 Finally
+                     Threading.Thread.CurrentThread.CurrentCulture = culture
+                 End Try
+             End Sub)
     End Sub
 
     ' 100 points: the carrier fills columns 380-410; -32 dBm on the waterfall's colour scale is

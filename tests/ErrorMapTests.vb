@@ -18,6 +18,10 @@ Public Class ErrorMapTests
                  f.TabControl1.SelectedTab = f.TabPage10
                  Answer("OK")
                  f.Button110.PerformClick()
+                 ' A cancelled file dialog adds no trace.
+                 Answer("Cancel")
+                 f.Button109.PerformClick()
+                 Assert.Empty(f.ListBox5.Items)
                  Answer(Path.GetFullPath("high.csv"), "-10")
                  f.Button109.PerformClick()
                  Answer(Path.GetFullPath("low.csv"), "-30")

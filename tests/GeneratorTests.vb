@@ -26,9 +26,17 @@ Public Class GeneratorTests
                  ' The second preset holds 138.000 MHz.
                  f.Button74.PerformClick()
                  f.Button9.PerformClick()
+                 f.Button90.PerformClick()
+                 ' A preset whose MHz value times 1000 falls just below the whole kHz in binary.
+                 f.CheckBox8.Checked = True
+                 KeypadTests.Answer(TorveTix.My.MyProject.Forms.Form3, "2", "5", "6", ".", "0", "2", "5", "MHz")
+                 f.Button75.PerformClick()
+                 f.CheckBox8.Checked = False
+                 f.Button75.PerformClick()
+                 f.Button9.PerformClick()
              End Sub)
         Pump(300)
-        Assert.Equal({"f0433920000", "x440000000001000000001", "f0138000000"}, board.Commands)
+        Assert.Equal({"f0433920000", "x440000000001000000001", "f0138000000", "x440000000001000000001", "f0256025000"}, board.Commands)
     End Sub
 
     <Fact>
@@ -52,6 +60,13 @@ Public Class GeneratorTests
                  GetType(ScrollBar).GetMethod("OnScroll", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.HScrollBar2, {New ScrollEventArgs(ScrollEventType.ThumbPosition, 1000)})
                  Assert.Equal({1000000000.0, 2000000000.0, 3000000000.0, 4000000000.0, 5000000000.0}, boxes.Select(Function(b) Val(b.Text)))
                  f.Button103.PerformClick()
+                 ' Band n runs from n x 138 to n x 4400 MHz: the fundamental's white band ends at
+                 ' column 206, where the 2nd harmonic's red band goes on.
+                 f.ComboBox4.SelectedItem = "ADF4350 (138MHz-4.4GHz)"
+                 f.TextBox85.Text = "867840000"
+                 preview = New Bitmap(f.PictureBox10.Image)
+                 Assert.Equal(Color.White.ToArgb, preview.GetPixel(203, 150).ToArgb)
+                 Assert.Equal(Color.Red.ToArgb, preview.GetPixel(210, 150).ToArgb)
              End Sub)
         Pump(300)
         Assert.Equal({"f0433920000", "f1000000000", "x440000000001000000001"}, board.Commands.Distinct())

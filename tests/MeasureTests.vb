@@ -220,8 +220,13 @@ Public Class MeasureTests
                      Assert.InRange(Val(f.Label47.Text), 0.00093, 0.00107)
                      Assert.Equal(10, Val(f.TextBox60.Text))
                      Assert.Equal(0.1, Val(f.TextBox61.Text))
+                     ' Samples below the board's 100 are measured as 100, with their step.
+                     f.ComboBox2.Text = "50"
+                     f.Button34.PerformClick()
+                     Assert.InRange(Val(f.Label46.Text), -30.3, -29.7)
+                     Assert.Equal(0.1, Val(f.TextBox61.Text))
                  End Sub)
-            Assert.Equal({"x043000000000100000100"}, board.Commands)
+            Assert.Equal({"x043000000000100000100", "x043000000000100000100"}, board.Commands)
         End Using
     End Sub
 

@@ -38,8 +38,39 @@ Public Class SweepTests
                  Assert.InRange(Val(f.TextBox66.Text), -42, -38)
                  Assert.InRange(Val(f.TextBox65.Text), -93, -88)
                  Assert.InRange(Val(f.TextBox67.Text), -91, -88)
+                 ' Samples typed below the board's 100: 100 points are swept, the 50 that the
+                 ' trace holds are drawn, the carrier among them (the curve overshoots its peak).
+                 f.ComboBox8.Text = "50"
+                 Sweep(f, 800)
+                 Assert.InRange(RowsIn(Picture(f.PictureBox1), 392, LiveColour).Min, 205, 245)
              End Sub)
         Assert.Equal("x043000000000020000500", board.Commands.First)
+    End Sub
+
+    ' Notches between carriers 0.24 MHz apart (points 460/472 and 480/492 of 430-440 MHz in 500
+    ' points), all in the last 200 bytes of the answer: the Notch filter's pass after the last
+    ' byte, whose sweep is then logged, fills them both, with the level of the point before the
+    ' notch (-42 dBm, or -76 dBm where noise lets the window start a point earlier), above the
+    ' -80 dBm floor.
+    <Fact>
+    Public Sub NotchFilterFillsEveryNotchOfTheSweep()
+        Using notches As New Board("439.2:-30", "439.44:-30", "439.6:-30", "439.84:-30")
+            Dim log = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".sal")
+            Dim f = SweepFrom430To440(notches, 1500, Sub(form)
+                                                        form.CheckBox17.Checked = True
+                                                        AnswerFileDialog(log)
+                                                        form.Button49.PerformClick()
+                                                    End Sub)
+            OnUi(Sub() f.Button51.PerformClick())
+            ' After the three header lines, each sweep is 1997 level bytes and three lines.
+            Dim lines = IO.File.ReadAllLines(log)
+            Assert.True(lines.Length >= 3 + 2 * 2000)
+            For sweepStart = 3 To lines.Length - 2000 Step 2000
+                For Each point In {466, 486}
+                    Assert.InRange(Val(lines(sweepStart + point * 4)) + 256 * Val(lines(sweepStart + point * 4 + 1)), 50, 350)
+                Next
+            Next
+        End Using
     End Sub
 
     <Fact>

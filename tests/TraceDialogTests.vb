@@ -62,37 +62,76 @@ Public Class TraceDialogTests
                  Assert.All(trace6, Sub(p) Assert.InRange(p.Y, 550 - 122 - 1, 550 - 122 + 1))
                  Assert.True(TextShown(f, "SWR Measurement", 10, Color.White, New Point(110, 10), 500))
                  Assert.True(TextShown(f, "5.00 SWR", 8, Color.Gray, New Point(950, 50)))
+                 ' On the mirrored view (negative LOF) a point marker at column 600 stands on point
+                 ' 200 of 35-4400 MHz, and names its frequency.
+                 f.TextBox7.Text = "-100"
+                 ClickSpectrum(f, MouseButtons.Right, 600)
+                 Pump(400)
+                 Dim marked = CType(GetField(f, "trace6"), Point())(200)
+                 Assert.Equal(600, marked.X)
+                 Assert.True(TextShown(f, "1781.000 MHz", 8, Color.Red, New Point(606, marked.Y - 30)))
              End Sub)
+        ' Impedance instead of SWR: 50 Ohm x (1.22 - 1) is 11.1 Ohm, exported as the plot gives it.
+        OnUi(Sub()
+                 f.TextBox7.Text = "0"
+                 Dim form6 = TorveTix.My.MyProject.Forms.Form6
+                 WhenShown(form6, Sub()
+                                      form6.CheckBox2.Checked = True
+                                      form6.Button1.PerformClick()
+                                  End Sub)
+                 f.Button91.PerformClick()
+                 Pump(400)
+             End Sub)
+        Dim lines = Export(f, Function(form7) form7.RadioButton5)
+        Assert.StartsWith("WELNEFEN Simple Spectrum Analyser - Exported Impedance Trace on ", lines(0))
+        Assert.Equal("Frequency,Ohm", lines(1))
+        Assert.All(lines.Skip(2), Sub(l) Assert.InRange(Val(l.Split(","c)(1)), 10.5, 11.7))
     End Sub
 
-    <Fact>
-    Public Sub ExportWithCommaWritesHeaderAndOneRowPerPoint()
-        Dim f = StartProgram()
-        Dim csv = Path.Combine(Environment.CurrentDirectory, "live.csv")
+    ''' <summary>Exports through the Trace group's icon button the trace chosen in Form7, with the "," separator.</summary>
+    Private Function Export(ByVal f As TorveTix.Form1, ByVal trace As Func(Of TorveTix.Form7, RadioButton)) As String()
+        Dim csv = Path.Combine(Environment.CurrentDirectory, Guid.NewGuid.ToString("N") & ".csv")
         OnUi(Sub()
-                 Dim d = CType(GetField(f, "d"), Single(,))
-                 SetField(f, "steps", 500)
-                 d(0, 1) = 200
                  Dim form7 = TorveTix.My.MyProject.Forms.Form7
                  WhenShown(form7, Sub()
+                                      trace(form7).PerformClick()
                                       form7.RadioButton10.PerformClick()
                                       form7.Button1.PerformClick()
-                                      WhenDialogShown(Sub(dialog)
-                                                          CType(FileDialogField(dialog, "fileNameComboBox"), ComboBox).Text = csv
-                                                          CType(FileDialogField(dialog, "openSaveButton"), Button).PerformClick()
-                                                      End Sub)
+                                      AnswerFileDialog(csv)
                                   End Sub)
                  f.Button99.PerformClick()
                  Pump(1000)
              End Sub)
-        Dim lines = File.ReadAllLines(csv)
+        Return File.ReadAllLines(csv)
+    End Function
+
+    ' The first point, raw 200, exported from the normal view, the full-screen waterfall and the
+    ' mirrored view (negative LOF): always the start frequency and the same level.
+    <Fact>
+    Public Sub ExportWithCommaWritesHeaderAndOneRowPerPoint()
+        Dim f = StartProgram()
+        OnUi(Sub()
+                 Dim d = CType(GetField(f, "d"), Single(,))
+                 SetField(f, "steps", 500)
+                 d(0, 1) = 200
+             End Sub)
+        Dim lines = Export(f, Function(form7) form7.RadioButton1)
         Assert.StartsWith("WELNEFEN Simple Spectrum Analyser - Exported LIVE Trace on ", lines(0))
         Assert.Equal("Frequency,dBm", lines(1))
         Assert.Equal(2 + 500, lines.Length)
-        Dim first = lines(2).Split(","c)
-        Assert.Equal(35, Val(first(0)))
-        Assert.InRange(Val(first(1)), 200 * 0.191187 - 87.139634 - 0.2, 200 * 0.191187 - 87.139634 + 0.2)
         Assert.All(lines.Skip(2), Sub(l) Assert.Equal(2, l.Split(","c).Length))
+        For Each view In {"normal", "full screen", "mirrored"}
+            If view = "full screen" Then OnUi(Sub() ClickOn(f.PictureBox2))
+            If view = "mirrored" Then OnUi(Sub()
+                                               ClickOn(f.PictureBox2)
+                                               f.TextBox7.Text = "-100"
+                                           End Sub)
+            If view <> "normal" Then lines = Export(f, Function(form7) form7.RadioButton1)
+            ' The full-screen waterfall draws 0.95 dB a row.
+            Dim first = lines(2).Split(","c), tolerance = If(view = "full screen", 1, 0.2)
+            Assert.Equal(35, Val(first(0)))
+            Assert.InRange(Val(first(1)), 200 * 0.191187 - 87.139634 - tolerance, 200 * 0.191187 - 87.139634 + tolerance)
+        Next
     End Sub
 
     <Fact>
