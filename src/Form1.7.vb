@@ -298,7 +298,7 @@ Partial Public Class Form1
                                 c = Cal(ct, cs)
                                 c = (c + 87.139634) / 0.191187
 
-                                d(dummy - 1, 1) = c Mod 256
+                                d(dummy - 1, 1) = c - Int(c / 256) * 256
                                 d(dummy, 1) = Int(c / 256)
 
                             End If
