@@ -94,6 +94,9 @@ Public Module Harness
     Public Sub CloseProgram()
         If host Is Nothing Then Exit Sub
         OnUi(Sub()
+                 ' libgdiplus can corrupt its heap when the finalizer thread frees fonts while this
+                 ' thread makes others; a start makes hundreds, so the finalizers run while it waits.
+                 GC.WaitForPendingFinalizers()
                  If TorveTix.My.MyProject.Forms.m_Form1 IsNot Nothing Then
                      TorveTix.My.MyProject.Forms.Form1.Close()
                      TorveTix.My.MyProject.Forms.Form1 = Nothing
@@ -102,6 +105,8 @@ Public Module Harness
                  TorveTix.My.MyProject.Forms.Form6 = Nothing
                  TorveTix.My.MyProject.Forms.Form7 = Nothing
                  TorveTix.My.MyProject.Forms.Form8 = Nothing
+                 GC.Collect()
+                 GC.WaitForPendingFinalizers()
              End Sub)
     End Sub
 

@@ -8,7 +8,8 @@ dotnet build tests/TorveTix.Tests.vbproj -v q -nologo || exit 1
 [ -f stubs/Makefile ] && make -s -C stubs
 bash stubs/printer.sh
 runner=$(ls -d "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
-export HOME=$(mktemp -d) MONO_IOMAP=all LD_PRELOAD="$root/stubs/libserialpty.so"
+# A larger nursery means fewer collections, so fewer times that fonts are freed beside drawing.
+export HOME=$(mktemp -d) MONO_IOMAP=all LD_PRELOAD="$root/stubs/libserialpty.so" MONO_GC_PARAMS=nursery-size=64m
 log=$(mktemp)
 xvfb-run -a -n $((100 + RANDOM % 5000)) -s "-screen 0 1600x1000x24" mono "$runner" tests/bin/Debug/net48/TorveTix.Tests.dll -parallel none -noshadow "$@" 2>&1 | tee "$log"
 line=$(grep -o 'Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*, Skipped: [0-9]*' "$log" | tail -1)
