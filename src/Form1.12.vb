@@ -202,7 +202,6 @@ Partial Public Class Form1
         bmp3 = bmp.Clone
         grafico3.Dispose()
         grafico3 = Graphics.FromImage(bmp3)
-        mouse_y_down = -1 : mouse_y_up = -1
         PictureBox8.Image = bmp3
         ' Resetting the stroke starts here stops the first new stroke from joining a point drawn
         ' on the discarded image.
