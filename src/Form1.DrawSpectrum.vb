@@ -12,8 +12,8 @@ Partial Public Class Form1
 
     Public Sub DrawSpectrum()
         'Draw Spectrum Every Second
-        Dim t1 As Integer
-        Dim m2dbm As Single, m1dbm As Single
+        Dim channel_points As Integer
+        Dim m2dbm As Single, point_dbm As Single
         Dim c, transponder_start, transponder_stop As Integer
         Dim save_x1, save_x2 As Single
         Dim trace5_min, trace5_max As Single
@@ -23,7 +23,7 @@ Partial Public Class Form1
         ' Any runtime error jumps to the end. That skips the rest of the drawing, the image update
         ' and any export, and clears save_trace.
         On Error GoTo drawspectrum_ERR
-        Dim alarm_type As String = ""
+        Dim alarm_message As String = ""
         ' The flag is cleared before the dialog, so cancelling does not reopen it on the next
         ' draw.
         If load_spectrum Then
@@ -203,53 +203,53 @@ Partial Public Class Form1
                 '550 (is the baseline) - (trace3 pixel -(3.75 * (trace3-trace7)).
                 '--------------------
                 If Button92.BackColor = Color.LightGray And Form6.CheckBox1.Checked = False Then 'compute and draw trace math only if is on 
-                    Dim math_operation As String = ""
-                    Dim math_operation2 As String = ""
+                    Dim operand1_name As String = ""
+                    Dim operand2_name As String = ""
                     Dim math_operator As String = ""
                     'First Operand
                     Dim operand1 As Single
                     If Form6.RadioButton1.Checked Then
-                        operand1 = trace1(ti).Y : math_operation = "LIVE"
+                        operand1 = trace1(ti).Y : operand1_name = "LIVE"
                     End If
                     If Form6.RadioButton2.Checked Then
-                        operand1 = trace2(ti).Y : math_operation = "MIN"
+                        operand1 = trace2(ti).Y : operand1_name = "MIN"
                     End If
                     If Form6.RadioButton3.Checked Then
-                        operand1 = trace3(ti).Y : math_operation = "MAX"
+                        operand1 = trace3(ti).Y : operand1_name = "MAX"
                     End If
                     If Form6.RadioButton4.Checked Then
-                        operand1 = trace4(ti).Y : math_operation = "AVG"
+                        operand1 = trace4(ti).Y : operand1_name = "AVG"
                     End If
                     ' Operands taken from trace points are pixel rows and must be turned back into
                     ' dB here. MEM and the constant are already in dB, so they are assigned after
                     ' this conversion and overwrite it. With none of the first four buttons
                     ' checked, the operand becomes dbmax.
                     operand1 = operand1 / mult + dbmax 'set the trace in dB
-                    If Form6.RadioButton5.Checked Then operand1 = trace7(ti, 2) : math_operation = "MEM"
+                    If Form6.RadioButton5.Checked Then operand1 = trace7(ti, 2) : operand1_name = "MEM"
                     If Form6.RadioButton6.Checked Then
                         operand1 = Val(Form6.TextBox1.Text)
-                        math_operation = Form6.TextBox1.Text & "dB"
+                        operand1_name = Form6.TextBox1.Text & "dB"
                     End If
 
                     'Second Operand
                     Dim operand2 As Single
                     If Form6.RadioButton9.Checked Then
-                        operand2 = trace1(ti).Y : math_operation2 = "LIVE"
+                        operand2 = trace1(ti).Y : operand2_name = "LIVE"
                     End If
                     If Form6.RadioButton10.Checked Then
-                        operand2 = trace2(ti).Y : math_operation2 = "MIN"
+                        operand2 = trace2(ti).Y : operand2_name = "MIN"
                     End If
                     If Form6.RadioButton11.Checked Then
-                        operand2 = trace3(ti).Y : math_operation2 = "MAX"
+                        operand2 = trace3(ti).Y : operand2_name = "MAX"
                     End If
                     If Form6.RadioButton12.Checked Then
-                        operand2 = trace4(ti).Y : math_operation2 = "AVG"
+                        operand2 = trace4(ti).Y : operand2_name = "AVG"
                     End If
                     operand2 = operand2 / mult + dbmax 'set the trace in dB
-                    If Form6.RadioButton13.Checked Then operand2 = trace7(ti, 2) : math_operation2 = "MEM"
+                    If Form6.RadioButton13.Checked Then operand2 = trace7(ti, 2) : operand2_name = "MEM"
                     If Form6.RadioButton14.Checked Then
                         operand2 = Val(Form6.TextBox2.Text)
-                        math_operation2 = Form6.TextBox2.Text & "dB"
+                        operand2_name = Form6.TextBox2.Text & "dB"
                     End If
 
                     If Form6.RadioButton7.Checked Then
@@ -271,7 +271,7 @@ Partial Public Class Form1
                         trace6(ti).Y = mult * (operand1 / operand2 - dbmax)
                         math_operator = " / "
                     End If
-                    grafico.DrawString(math_operation & math_operator & math_operation2, _
+                    grafico.DrawString(operand1_name & math_operator & operand2_name, _
                               New Font("Tahoma", 10), _
                               Brushes.White, _
                               New Point(110, 10))
@@ -297,13 +297,13 @@ Partial Public Class Form1
                 End If
 
                 If Button92.BackColor = Color.LightGray And Form6.CheckBox1.Checked Then 'compute and draw trace SWR only if is on 
-                    Dim rho_module, swr_points, swr As Single
-                    rho_module = 0
+                    Dim return_loss, swr_points, swr As Single
+                    return_loss = 0
                     ' The difference is rounded to 0.1 dB, e.g. 12.34 becomes 12.3. A zero
                     ' difference becomes 0.0001 because 1 - 10^(-d/20) is 0 at d = 0, and the
                     ' ratio below would divide by zero.
-                    rho_module = Int(Math.Abs(trace7(ti, 2) - (trace1(ti).Y / mult + dbmax)) * 10 + 0.5) / 10
-                    If rho_module = 0 Then rho_module = 0.0001
+                    return_loss = Int(Math.Abs(trace7(ti, 2) - (trace1(ti).Y / mult + dbmax)) * 10 + 0.5) / 10
+                    If return_loss = 0 Then return_loss = 0.0001
                     trace6(ti).X = x
                     'recover trace7 value (reference value) and download the trace one
                     If Form6.RadioButton17.Checked Then
@@ -311,9 +311,9 @@ Partial Public Class Form1
                         ' gives r 0.1 and a ratio of 1.222. RadioButton17 plots 100 pixels per
                         ' unit up from a 550 baseline, so 1.222 lands on row 427.8. Otherwise 10
                         ' pixels per unit puts it on row 537.8, which the clamp moves to 499.
-                        trace6(ti).Y = 550 - 100 * ((1 + 10 ^ (-rho_module / 20)) / (1 - 10 ^ (-rho_module / 20)))
+                        trace6(ti).Y = 550 - 100 * ((1 + 10 ^ (-return_loss / 20)) / (1 - 10 ^ (-return_loss / 20)))
                     Else
-                        trace6(ti).Y = 550 - 10 * ((1 + 10 ^ (-rho_module / 20)) / (1 - 10 ^ (-rho_module / 20)))
+                        trace6(ti).Y = 550 - 10 * ((1 + 10 ^ (-return_loss / 20)) / (1 - 10 ^ (-return_loss / 20)))
                     End If
 
                     If Form6.CheckBox2.Checked Then 'impedance measure
@@ -321,9 +321,9 @@ Partial Public Class Form1
                             ' The impedance view plots Z0 × ratio - Z0 at 2 pixels per ohm up from
                             ' row 500. Z0 is 75 with RadioButton20 and 50 otherwise. Example:
                             ' ratio 1.222 with Z0 50 gives 11.1 Ohm on row 477.8.
-                            trace6(ti).Y = 500 - 2 * (((1 + 10 ^ (-rho_module / 20)) / (1 - 10 ^ (-rho_module / 20))) * 75 - 75)
+                            trace6(ti).Y = 500 - 2 * (((1 + 10 ^ (-return_loss / 20)) / (1 - 10 ^ (-return_loss / 20))) * 75 - 75)
                         Else
-                            trace6(ti).Y = 500 - 2 * (((1 + 10 ^ (-rho_module / 20)) / (1 - 10 ^ (-rho_module / 20))) * 50 - 50)
+                            trace6(ti).Y = 500 - 2 * (((1 + 10 ^ (-return_loss / 20)) / (1 - 10 ^ (-return_loss / 20))) * 50 - 50)
                         End If
                         grafico.DrawString("Impedance Measurement", _
                                  New Font("Tahoma", 10), _
@@ -354,14 +354,14 @@ Partial Public Class Form1
                             If Form6.CheckBox2.Checked Then
                                 grafico.DrawString(Format(Val(TextBox1.Text) + (x * ((Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000)), "0.000") & " MHz", New Font("Tahoma", 8), Brushes.Red, New Point(x + 6, trace6(ti).Y - 30))
                                 If Form6.RadioButton20.Checked Then
-                                    grafico.DrawString(Format(((1 + 10 ^ (-rho_module / 20)) / (1 - 10 ^ (-rho_module / 20))) * 75 - 75, "0.0") & " Ohm", New Font("Tahoma", 8), Brushes.Red, New Point(x + 6, trace6(ti).Y - 20))
+                                    grafico.DrawString(Format(((1 + 10 ^ (-return_loss / 20)) / (1 - 10 ^ (-return_loss / 20))) * 75 - 75, "0.0") & " Ohm", New Font("Tahoma", 8), Brushes.Red, New Point(x + 6, trace6(ti).Y - 20))
                                 Else
-                                    grafico.DrawString(Format(((1 + 10 ^ (-rho_module / 20)) / (1 - 10 ^ (-rho_module / 20))) * 50 - 50, "0.0") & " Ohm", New Font("Tahoma", 8), Brushes.Red, New Point(x + 6, trace6(ti).Y - 20))
+                                    grafico.DrawString(Format(((1 + 10 ^ (-return_loss / 20)) / (1 - 10 ^ (-return_loss / 20))) * 50 - 50, "0.0") & " Ohm", New Font("Tahoma", 8), Brushes.Red, New Point(x + 6, trace6(ti).Y - 20))
                                 End If
                                 grafico.DrawArc(cor_vermelho, x - 4, trace6(ti).Y - 4, 8, 8, 0, 360)
                             Else
                                 grafico.DrawString(Format(Val(TextBox1.Text) + (x * ((Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000)), "0.000") & " MHz", New Font("Tahoma", 8), Brushes.Red, New Point(x + 6, trace6(ti).Y - 30))
-                                grafico.DrawString(Format((1 + 10 ^ (-rho_module / 20)) / (1 - 10 ^ (-rho_module / 20)), "0.0") & " SWR", New Font("Tahoma", 8), Brushes.Red, New Point(x + 6, trace6(ti).Y - 20))
+                                grafico.DrawString(Format((1 + 10 ^ (-return_loss / 20)) / (1 - 10 ^ (-return_loss / 20)), "0.0") & " SWR", New Font("Tahoma", 8), Brushes.Red, New Point(x + 6, trace6(ti).Y - 20))
                                 grafico.DrawArc(cor_vermelho, x - 4, trace6(ti).Y - 4, 8, 8, 0, 360)
                             End If
                         End If
@@ -504,11 +504,11 @@ Partial Public Class Form1
                             ' Replace forces a dot decimal separator whatever the locale. When
                             ' TextBox7 is non-zero it is added to the frequency.
                             ListBox2.Items.Add(DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm")
-                            alarm_type = DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
+                            alarm_message = DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
                             alarm = True
                         Else
                             ListBox2.Items.Add(DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(((x * ((stop_freq - start_freq) / 1000)) + start_freq), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm")
-                            alarm_type = DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
+                            alarm_message = DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
                             alarm = True
                         End If
                         ListBox2.SelectedIndex = ListBox2.Items.Count - 1
@@ -517,11 +517,11 @@ Partial Public Class Form1
                         Label85.Text = "ALARM: MIN"
                         If Not Val(TextBox7.Text) = 0 Then
                             ListBox2.Items.Add(DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm")
-                            alarm_type = DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
+                            alarm_message = DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
                             alarm = True
                         Else
                             ListBox2.Items.Add(DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(((x * ((stop_freq - start_freq) / 1000)) + start_freq), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm")
-                            alarm_type = DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
+                            alarm_message = DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs((x * ((stop_freq - start_freq) / 1000)) + start_freq + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
                             alarm = True
                         End If
                         ListBox2.SelectedIndex = ListBox2.Items.Count - 1
@@ -556,7 +556,7 @@ Partial Public Class Form1
                 ' is checked.
                 If CheckBox10.Checked Then
                     grafico.DrawLine(cor_laranja, 0, (maxline - 6) * mult, 1000, (maxline - 6) * mult)
-                    'find the scend column if the signal is more near than 3dB
+                    'find the scend column if the signal is more near than 6dB
                     If (d(i, trace_selected) + d(i + 1, trace_selected) * 256) * 0.191187 - 87.139634 > (d(f_max, trace_selected) + d(f_max + 1, trace_selected) * 256) * 0.191187 - 87.139634 - 6 And f6_passed = False Then
                         f6_passed = True
                         grafico.DrawLine(cor_laranja, x, 0, x, 500)
@@ -574,7 +574,7 @@ Partial Public Class Form1
                 End If
                 If CheckBox11.Checked Then
                     grafico.DrawLine(cor_vermelho, 0, (maxline - 60) * mult, 1000, (maxline - 60) * mult)
-                    'find the scend column if the signal is more near than 3dB
+                    'find the scend column if the signal is more near than 60dB
                     If (d(i, trace_selected) + d(i + 1, trace_selected) * 256) * 0.191187 - 87.139634 > (d(f_max, trace_selected) + d(f_max + 1, trace_selected) * 256) * 0.191187 - 87.139634 - 60 And f60_passed = False Then
                         f60_passed = True
                         grafico.DrawLine(cor_vermelho, x, 0, x, 500)
@@ -600,9 +600,9 @@ Partial Public Class Form1
                     If trace_selected = 4 Then grafico.FillRectangle(Brushes.Purple, trace4(ti).X, trace4(ti).Y, 1, 4000)
                     If trace_selected = 7 Then grafico.FillRectangle(Brushes.Purple, trace6(ti).X, trace6(ti).Y, 1, 4000)
                     'channel power
-                    m1dbm = (d(i, trace_selected) + d(i + 1, trace_selected) * 256) * 0.191187 - 87.139634
-                    total_mW = total_mW + (10 ^ (m1dbm / 10))
-                    t1 = t1 + 1
+                    point_dbm = (d(i, trace_selected) + d(i + 1, trace_selected) * 256) * 0.191187 - 87.139634
+                    total_mW = total_mW + (10 ^ (point_dbm / 10))
+                    channel_points = channel_points + 1
                 End If
 
                 ' Channel power is 10·log10(bandwidth / TextBox24 × mean mW of the summed points).
@@ -612,15 +612,15 @@ Partial Public Class Form1
 
 
                     If CheckBox11.Checked And CheckBox10.Checked = False And CheckBox9.Checked = False Then
-                        channel_power = 10 * Math.Log10(Val(TextBox81.Text) / Val(TextBox24.Text) * (1 / t1) * total_mW)
+                        channel_power = 10 * Math.Log10(Val(TextBox81.Text) / Val(TextBox24.Text) * (1 / channel_points) * total_mW)
                         grafico.DrawString("Channel Power @-60dB: " & Format(channel_power, "0.0") & "dB", New Font("Tahoma", 10), Brushes.Red, New Point(800, 460))
                     End If
                     If CheckBox11.Checked = False And CheckBox10.Checked And CheckBox9.Checked = False Then
-                        channel_power = 10 * Math.Log10(Val(TextBox80.Text) / Val(TextBox24.Text) * (1 / t1) * total_mW)
+                        channel_power = 10 * Math.Log10(Val(TextBox80.Text) / Val(TextBox24.Text) * (1 / channel_points) * total_mW)
                         grafico.DrawString("Channel Power @-6dB: " & Format(channel_power, "0.0") & "dB", New Font("Tahoma", 10), Brushes.Red, New Point(800, 460))
                     End If
                     If CheckBox11.Checked = False And CheckBox10.Checked = False And CheckBox9.Checked Then
-                        channel_power = 10 * Math.Log10(Val(TextBox79.Text) / Val(TextBox24.Text) * (1 / t1) * total_mW)
+                        channel_power = 10 * Math.Log10(Val(TextBox79.Text) / Val(TextBox24.Text) * (1 / channel_points) * total_mW)
                         grafico.DrawString("Channel Power @-3dB: " & Format(channel_power, "0.0") & "dB", New Font("Tahoma", 10), Brushes.Red, New Point(800, 460))
                     End If
 
@@ -640,12 +640,12 @@ Partial Public Class Form1
                 ' This writes the transponders found in this draw, one per line, with the TextBox7
                 ' offset added. Cancelling the dialog writes nothing.
                 save_transponder = False
-                Dim SaveFileDialog2 As New SaveFileDialog()
+                Dim transponder_dialog As New SaveFileDialog()
                 Dim FileToSaveAs3 As String = ""
-                SaveFileDialog2.DefaultExt = "*.txt"
-                SaveFileDialog2.Filter = "Text documents (.txt)|*.txt"
-                SaveFileDialog2.ShowDialog()
-                FileToSaveAs3 = SaveFileDialog2.FileName
+                transponder_dialog.DefaultExt = "*.txt"
+                transponder_dialog.Filter = "Text documents (.txt)|*.txt"
+                transponder_dialog.ShowDialog()
+                FileToSaveAs3 = transponder_dialog.FileName
                 If FileToSaveAs3 <> "" Then
                     Dim objWriter3 As New StreamWriter(FileToSaveAs3)
                     For tran = 0 To trans_count - 1 Step 1
@@ -690,22 +690,22 @@ Partial Public Class Form1
                 For k = db_start To db_stop Step db_decade
                     grafico.DrawLine(mypen, 0, (k - dbmax) * mult, 1000, (k - dbmax) * mult)
                     If CheckBox2.Checked Then
-                        grafico.DrawString(Str(Int(k)) & "dB", New Font("Tahoma", 8), Brushes.DarkGray, New Point(10, (k - dbmax) * mult))
+                        grafico.DrawString(Str(k) & "dB", New Font("Tahoma", 8), Brushes.DarkGray, New Point(10, (k - dbmax) * mult))
                     Else
-                        grafico.DrawString(Str(Int(k)) & "dB", New Font("Tahoma", 12), Brushes.DarkGray, New Point(10, (k - dbmax) * mult))
+                        grafico.DrawString(Str(k) & "dB", New Font("Tahoma", 12), Brushes.DarkGray, New Point(10, (k - dbmax) * mult))
                     End If
                 Next
             End If
 
             If Button92.BackColor = Color.LightGray And Form6.CheckBox1.Checked Then
-                Dim swr_array As Single = 0
+                Dim scale_value As Single = 0
                 If Form6.CheckBox2.Checked Then
                     ' The impedance grid is 25 Ohm per 50 pixels, with 0 Ohm at the bottom,
                     ' matching the 2 pixels per ohm of the plot.
                     For k = 0 To 500 Step 50
-                        grafico.DrawString(Format(swr_array, "0") & " Ohm", New Font("Tahoma", 8), Brushes.Gray, New Point(950, 500 - k))
+                        grafico.DrawString(Format(scale_value, "0") & " Ohm", New Font("Tahoma", 8), Brushes.Gray, New Point(950, 500 - k))
                         grafico.DrawLine(mypen, 0, k, 1000, k)
-                        swr_array = swr_array + 25
+                        scale_value = scale_value + 25
                     Next
                 Else
                     ' SWR labels start at 0 on row 550 and step every 50 pixels: 0.5 per step with
@@ -713,11 +713,11 @@ Partial Public Class Form1
                     ' of the plot.
                     For k = -50 To 450 Step 50
                         If Form6.RadioButton17.Checked Then
-                            grafico.DrawString(Format(swr_array, "0.00") & " SWR", New Font("Tahoma", 8), Brushes.Gray, New Point(950, 500 - k))
-                            swr_array += 0.5
+                            grafico.DrawString(Format(scale_value, "0.00") & " SWR", New Font("Tahoma", 8), Brushes.Gray, New Point(950, 500 - k))
+                            scale_value += 0.5
                         Else
-                            grafico.DrawString(Format(swr_array, "0.00") & " SWR", New Font("Tahoma", 8), Brushes.Gray, New Point(950, 500 - k))
-                            swr_array += 5
+                            grafico.DrawString(Format(scale_value, "0.00") & " SWR", New Font("Tahoma", 8), Brushes.Gray, New Point(950, 500 - k))
+                            scale_value += 5
                         End If
 
                         grafico.DrawLine(mypen, 0, k, 1000, k)
@@ -775,12 +775,12 @@ Partial Public Class Form1
 
             'alarm on screen
             If trigger_active And alarm Then
-                ' Both file paths are relative to the working directory. alarm_type holds the last
+                ' Both file paths are relative to the working directory. alarm_message holds the last
                 ' alarm line of this draw.
                 My.Computer.Audio.Play("alarm.wav", AudioPlayMode.Background)
                 If CheckBox5.Checked Then
                     bmp.Save("alarm.png", System.Drawing.Imaging.ImageFormat.Png)
-                    send_alarm_mail(alarm_type)
+                    send_alarm_mail(alarm_message)
                 End If
             End If
             If CheckBox13.Checked Then 'draw satellite name
@@ -940,12 +940,12 @@ Partial Public Class Form1
             Form7.ShowDialog()
             export_trace = False
             save_transponder = False
-            Dim SaveFileDialog3 As New SaveFileDialog()
+            Dim export_dialog As New SaveFileDialog()
             Dim FileToSaveAs4 As String = ""
-            SaveFileDialog3.DefaultExt = "*.csv"
-            SaveFileDialog3.Filter = "Text documents (.csv)|*.csv"
-            SaveFileDialog3.ShowDialog()
-            FileToSaveAs4 = SaveFileDialog3.FileName
+            export_dialog.DefaultExt = "*.csv"
+            export_dialog.Filter = "Text documents (.csv)|*.csv"
+            export_dialog.ShowDialog()
+            FileToSaveAs4 = export_dialog.FileName
             ' Rows are turned back into dB with the scale the frame drew with: 500 pixels, or 100 in
             ' the full-screen waterfall.
             Dim mult1 As Single = IIf(waterfall_full_screen, -100, -500) / (dbmax - dbmin)

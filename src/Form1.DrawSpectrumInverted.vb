@@ -63,11 +63,11 @@ Partial Public Class Form1
             ' Maps a level in dB below dbmax to a pixel row, with dbmax at row 0 and dbmin at row
             ' 500. With dbmax = 0 and dbmin = -100, scaley is -5, so -20 dBm lands on row 100.
             Dim scaley As Single = -500 / (dbmax - dbmin)
-            Dim spacing As Single = 0
+            Dim total_mW As Single = 0
             Dim p_max As Single = 0
             Dim temp1 As Single
             Dim temp2 As Single
-            Dim count34 As Integer
+            Dim channel_points As Integer
             x = 0
             ReDim trace1(Val(ComboBox8.Text) - 1)
             ReDim trace2(Val(ComboBox8.Text) - 1)
@@ -86,12 +86,12 @@ Partial Public Class Form1
 
             Dim n As Integer = 0
 
-            Dim max As Integer
-            Dim count As Integer
-            Dim en As Boolean = False
+            Dim transponder_level As Integer
+            Dim transponder_start As Integer
+            Dim transponder_detection As Boolean = False
             trans_count = 0
 
-            Dim min As Integer
+            Dim transponder_stop As Integer
             Dim min_level As Single
             Dim minmin As Single
             Dim maxmax As Single
@@ -100,16 +100,16 @@ Partial Public Class Form1
             Dim latime2 As Single
             'de la marjine:
 
-            Dim uu As Integer = 0
+            Dim yline As Integer = 0
             ' Gradient strip at the left edge: row 0 uses colormap(255) and row 500 uses
             ' colormap(0), so colormap needs at least 256 entries.
-            Dim zx As New Pen(colormap(255 - uu * 255 / 500))
+            Dim myp As New Pen(colormap(255 - yline * 255 / 500))
             Do
-                zx = New Pen(colormap(255 - uu * 255 / 500))
-                grafico.DrawLine(zx, 1, uu, 3, uu)
-                zx.Dispose()
-                uu = uu + 1
-            Loop Until uu > 500
+                myp = New Pen(colormap(255 - yline * 255 / 500))
+                grafico.DrawLine(myp, 1, yline, 3, yline)
+                myp.Dispose()
+                yline = yline + 1
+            Loop Until yline > 500
 
             ' Status and alarm are reset every frame, so they reflect only the current sweep, and
             ' the last point out of limits decides the label.
@@ -119,10 +119,10 @@ Partial Public Class Form1
 
             Dim prima_gasire As Boolean = False
             Dim a_doua_gasire As Boolean = False
-            Dim es_ok As Boolean = False
-            Dim s_ok As Boolean = False
-            Dim n_ok As Boolean = False
-            Dim ok34 As Boolean = False
+            Dim f60_passed_2 As Boolean = False
+            Dim f6_passed_2 As Boolean = False
+            Dim f6_passed As Boolean = False
+            Dim f60_passed As Boolean = False
             If marker_col = 7 Then
                 min_level = 0
                 minmin = 9999
@@ -192,100 +192,100 @@ Partial Public Class Form1
                     grafico.FillRectangle(bg, trace2(n).X, trace2(n).Y, 1, 4000)
                 End If
                 If Button92.BackColor = Color.LightGray And Form6.CheckBox1.Checked = False Then
-                    Dim text11 As String = ""
-                    Dim text22 As String = ""
-                    Dim text33 As String = ""
-                    Dim trace11 As Single
-                    Dim trace22 As Single
+                    Dim operand1_name As String = ""
+                    Dim math_operator As String = ""
+                    Dim operand2_name As String = ""
+                    Dim operand1 As Single
+                    Dim operand2 As Single
 
                     If Form6.RadioButton1.Checked = True Then
-                        trace11 = trace1(n).Y
-                        text11 = "LIVE"
+                        operand1 = trace1(n).Y
+                        operand1_name = "LIVE"
                     End If
                     If Form6.RadioButton2.Checked = True Then
-                        trace11 = trace2(n).Y
-                        text11 = "MIN"
+                        operand1 = trace2(n).Y
+                        operand1_name = "MIN"
                     End If
                     If Form6.RadioButton3.Checked = True Then
-                        trace11 = trace3(n).Y
-                        text11 = "MAX"
+                        operand1 = trace3(n).Y
+                        operand1_name = "MAX"
                     End If
                     If Form6.RadioButton4.Checked = True Then
-                        trace11 = trace4(n).Y
-                        text11 = "AVG"
+                        operand1 = trace4(n).Y
+                        operand1_name = "AVG"
                     End If
                     ' LIVE, MIN, MAX and AVG hold pixel rows and are turned back into dB here. MEM
                     ' and the constant are already in dB, so they must be assigned after this
                     ' conversion or they would be converted twice.
-                    trace11 = trace11 / scaley + dbmax
+                    operand1 = operand1 / scaley + dbmax
                     If Form6.RadioButton5.Checked = True Then
-                        trace11 = trace7(n, 2)
-                        text11 = "MEM"
+                        operand1 = trace7(n, 2)
+                        operand1_name = "MEM"
                     End If
                     If Form6.RadioButton6.Checked = True Then
-                        trace11 = Val(Form6.TextBox1.Text)
-                        text11 = Form6.TextBox1.Text & "dB"
+                        operand1 = Val(Form6.TextBox1.Text)
+                        operand1_name = Form6.TextBox1.Text & "dB"
                     End If
 
                     If Form6.RadioButton9.Checked = True Then
-                        trace22 = trace1(n).Y
-                        text33 = "LIVE"
+                        operand2 = trace1(n).Y
+                        operand2_name = "LIVE"
                     End If
                     If Form6.RadioButton10.Checked = True Then
-                        trace22 = trace2(n).Y
-                        text33 = "MIN"
+                        operand2 = trace2(n).Y
+                        operand2_name = "MIN"
                     End If
                     If Form6.RadioButton11.Checked = True Then
-                        trace22 = trace3(n).Y
-                        text33 = "MAX"
+                        operand2 = trace3(n).Y
+                        operand2_name = "MAX"
                     End If
                     If Form6.RadioButton12.Checked = True Then
-                        trace22 = trace4(n).Y
-                        text33 = "AVG"
+                        operand2 = trace4(n).Y
+                        operand2_name = "AVG"
                     End If
 
                     ' Same order rule as for the first operand: pixel rows become dB before MEM or
-                    ' the constant can overwrite trace22.
-                    trace22 = trace22 / scaley + dbmax
+                    ' the constant can overwrite operand2.
+                    operand2 = operand2 / scaley + dbmax
 
                     If Form6.RadioButton13.Checked = True Then
-                        trace22 = trace7(n, 2)
-                        text33 = "MEM"
+                        operand2 = trace7(n, 2)
+                        operand2_name = "MEM"
                     End If
                     If Form6.RadioButton14.Checked = True Then
-                        trace22 = Val(Form6.TextBox2.Text)
-                        text33 = Form6.TextBox2.Text & "dB"
+                        operand2 = Val(Form6.TextBox2.Text)
+                        operand2_name = Form6.TextBox2.Text & "dB"
                     End If
 
                     If Form6.RadioButton7.Checked = True Then
                         trace6(n).X = 1000 - x
                         ' The result of the operation is treated as a dB value and plotted on the
                         ' same scale as the other traces.
-                        trace6(n).Y = scaley * (trace11 - trace22 - dbmax)
-                        text22 = " - "
+                        trace6(n).Y = scaley * (operand1 - operand2 - dbmax)
+                        math_operator = " - "
 
                     Else
                         If Form6.RadioButton8.Checked = True Then
                             trace6(n).X = 1000 - x
-                            trace6(n).Y = scaley * (trace11 + trace22 - dbmax)
-                            text22 = " + "
+                            trace6(n).Y = scaley * (operand1 + operand2 - dbmax)
+                            math_operator = " + "
 
                         Else
                             If Form6.RadioButton15.Checked = True Then
                                 trace6(n).X = 1000 - x
-                                trace6(n).Y = scaley * (trace11 * trace22 - dbmax)
-                                text22 = " * "
+                                trace6(n).Y = scaley * (operand1 * operand2 - dbmax)
+                                math_operator = " * "
                             Else
                                 If Form6.RadioButton16.Checked = True Then
                                     trace6(n).X = 1000 - x
-                                    trace6(n).Y = scaley * (trace11 / trace22 - dbmax)
-                                    text22 = " / "
+                                    trace6(n).Y = scaley * (operand1 / operand2 - dbmax)
+                                    math_operator = " / "
                                 End If
                             End If
                         End If
 
                     End If
-                    grafico.DrawString(text11 & text22 & text33, New Font("Tahoma", 10), Brushes.White, New Point(110, 10))
+                    grafico.DrawString(operand1_name & math_operator & operand2_name, New Font("Tahoma", 10), Brushes.White, New Point(110, 10))
 
                     If CheckBox1.Checked = True Then
                         grafico.FillRectangle(bc, trace6(n).X, trace6(n).Y, 1, 4000)
@@ -312,21 +312,21 @@ Partial Public Class Form1
                 '----------------
 
                 If Button92.BackColor = Color.LightGray And Form6.CheckBox1.Checked = True Then
-                    Dim trace55 As Single = 0
+                    Dim return_loss As Single = 0
                     ' Return loss in dB is the gap between the memory trace and the live trace,
                     ' rounded to 0.1 dB.
-                    trace55 = Int(Math.Abs(trace7(n, 2) - (trace1(n).Y / scaley + dbmax)) * 10 + 0.5) / 10
+                    return_loss = Int(Math.Abs(trace7(n, 2) - (trace1(n).Y / scaley + dbmax)) * 10 + 0.5) / 10
                     ' A return loss of 0 makes 1 - 10^0 zero in the SWR denominator; the tiny
                     ' value keeps the SWR finite.
-                    If trace55 = 0 Then trace55 = 0.0001
+                    If return_loss = 0 Then return_loss = 0.0001
                     trace6(n).X = 1000 - x
                     If Form6.RadioButton17.Checked = True Then
                         ' SWR = (1 + g) / (1 - g) with g = 10^(-RL/20). At RL = 20 dB, g = 0.1 and
                         ' SWR = 1.222, which is plotted at row 550 - 100 * 1.222 = 427.8. This
                         ' scale gives 100 px per SWR unit; the other one gives 10 px per unit.
-                        trace6(n).Y = 550 - 100 * ((1 + (10 ^ (-trace55 / 20))) / (1 - (10 ^ (-trace55 / 20))))
+                        trace6(n).Y = 550 - 100 * ((1 + (10 ^ (-return_loss / 20))) / (1 - (10 ^ (-return_loss / 20))))
                     Else
-                        trace6(n).Y = 550 - 10 * ((1 + (10 ^ (-trace55 / 20))) / (1 - (10 ^ (-trace55 / 20))))
+                        trace6(n).Y = 550 - 10 * ((1 + (10 ^ (-return_loss / 20))) / (1 - (10 ^ (-return_loss / 20))))
 
                     End If
                     If Form6.CheckBox2.Checked = True Then
@@ -335,9 +335,9 @@ Partial Public Class Form1
                             ' Impedance is Z0 * (SWR - 1), with Z0 of 75 or 50 ohm, plotted at 2
                             ' px per ohm up from row 500. SWR 1.222 at 50 ohm gives 11.1 ohm on
                             ' row 477.8.
-                            trace6(n).Y = 500 - 2 * ((1 + (10 ^ (-trace55 / 20))) / (1 - (10 ^ (-trace55 / 20))) * 75 - 75)
+                            trace6(n).Y = 500 - 2 * ((1 + (10 ^ (-return_loss / 20))) / (1 - (10 ^ (-return_loss / 20))) * 75 - 75)
                         Else
-                            trace6(n).Y = 500 - 2 * ((1 + (10 ^ (-trace55 / 20))) / (1 - (10 ^ (-trace55 / 20))) * 50 - 50)
+                            trace6(n).Y = 500 - 2 * ((1 + (10 ^ (-return_loss / 20))) / (1 - (10 ^ (-return_loss / 20))) * 50 - 50)
                         End If
                         grafico.DrawString("Impedance Measurement", New Font("Tahoma", 10), Brushes.White, New Point(110, 10))
                     Else
@@ -361,15 +361,15 @@ Partial Public Class Form1
                             If Form6.CheckBox2.Checked = True Then
                                 grafico.DrawString(Format(Val(TextBox1.Text) + x * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000, "0.000") & " MHz", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 30))
                                 If Form6.RadioButton20.Checked = True Then
-                                    grafico.DrawString(Format(((1 + (10 ^ (-trace55 / 20))) / (1 - (10 ^ (-trace55 / 20))) * 75 - 75), "0.0") & " Ohm", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 20))
+                                    grafico.DrawString(Format(((1 + (10 ^ (-return_loss / 20))) / (1 - (10 ^ (-return_loss / 20))) * 75 - 75), "0.0") & " Ohm", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 20))
                                 Else
-                                    grafico.DrawString(Format(((1 + (10 ^ (-trace55 / 20))) / (1 - (10 ^ (-trace55 / 20))) * 50 - 50), "0.0") & " Ohm", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 20))
+                                    grafico.DrawString(Format(((1 + (10 ^ (-return_loss / 20))) / (1 - (10 ^ (-return_loss / 20))) * 50 - 50), "0.0") & " Ohm", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 20))
                                 End If
                                 grafico.DrawArc(cor_vermelho, 1000 - x - 4, trace6(n).Y - 4, 8, 8, 0, 360)
                             Else
 
                                 grafico.DrawString(Format(Val(TextBox1.Text) + x * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000, "0.000") & " MHz", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 30))
-                                grafico.DrawString(Format((1 + (10 ^ (-trace55 / 20))) / (1 - (10 ^ (-trace55 / 20))), "0.0") & " SWR", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 20))
+                                grafico.DrawString(Format((1 + (10 ^ (-return_loss / 20))) / (1 - (10 ^ (-return_loss / 20))), "0.0") & " SWR", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - x + 6, trace6(n).Y - 20))
                                 grafico.DrawArc(cor_vermelho, 1000 - x - 4, trace6(n).Y - 4, 8, 8, 0, 360)
 
                             End If
@@ -458,31 +458,31 @@ Partial Public Class Form1
 
                 If CheckBox6.Checked = True Then
                     ' Detection level as a percentage of treshold + maxline, both in dB below
-                    ' dbmax. max is Integer, so the level is rounded to a whole dB.
-                    max = (treshold + maxline) * Val(TextBox75.Text) / 100
-                    grafico.DrawLine(cor_laranja, 0, max * scaley, 1000, max * scaley)
+                    ' dbmax. transponder_level is Integer, so the level is rounded to a whole dB.
+                    transponder_level = (treshold + maxline) * Val(TextBox75.Text) / 100
+                    grafico.DrawLine(cor_laranja, 0, transponder_level * scaley, 1000, transponder_level * scaley)
 
                     ' A rising crossing above the level opens a span at x; the next falling
                     ' crossing closes it.
-                    If (d(i, marker_col) + d(i + 1, marker_col) * 256) * 0.191187 - 87.139634 - dbmax > max Then
-                        If en = False Then
-                            count = x
-                            en = True
+                    If (d(i, marker_col) + d(i + 1, marker_col) * 256) * 0.191187 - 87.139634 - dbmax > transponder_level Then
+                        If transponder_detection = False Then
+                            transponder_start = x
+                            transponder_detection = True
                         End If
                     End If
-                    If (d(i, marker_col) + d(i + 1, marker_col) * 256) * 0.191187 - 87.139634 - dbmax < max Then
-                        If en = True Then
-                            min = x
-                            en = False
-                            latime = min - count
+                    If (d(i, marker_col) + d(i + 1, marker_col) * 256) * 0.191187 - 87.139634 - dbmax < transponder_level Then
+                        If transponder_detection = True Then
+                            transponder_stop = x
+                            transponder_detection = False
+                            latime = transponder_stop - transponder_start
                             ' Width in MHz is pixels times span / 1000, so a 30 px span over a
                             ' 1000 MHz span is 30 MHz. Only spans wider than TextBox76 count as
                             ' transponders, and each is recorded at its centre.
                             latime2 = latime * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000
                             If latime2 > Val(TextBox76.Text) Then
-                                transponder(trans_count) = count + (min - count) / 2
+                                transponder(trans_count) = transponder_start + (transponder_stop - transponder_start) / 2
 
-                                Dim satellite_found As Boolean = False
+                                Dim satellite_signal_found As Boolean = False
                                 If satellite_id >= 0 Then
                                     Dim transpon As Integer = 0
                                     ' The centre frequency is truncated to whole MHz and matches a
@@ -493,10 +493,10 @@ Partial Public Class Form1
                                     transpon = Int(Val(TextBox1.Text) + transponder(trans_count) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000)
 
                                     If transponder_list(0, satellite_id) <> "" Then
-                                        For f789 = 1 To 150
+                                        For list_entry = 1 To 150
 
-                                            If transponder_list(f789, satellite_id) <> "" Then
-                                                If Val(transponder_list(f789, satellite_id)) - sensitivity <= transpon And transpon <= Val(transponder_list(f789, satellite_id)) + sensitivity Then satellite_found = True
+                                            If transponder_list(list_entry, satellite_id) <> "" Then
+                                                If Val(transponder_list(list_entry, satellite_id)) - sensitivity <= transpon And transpon <= Val(transponder_list(list_entry, satellite_id)) + sensitivity Then satellite_signal_found = True
                                             End If
                                         Next
                                     End If
@@ -509,12 +509,12 @@ Partial Public Class Form1
 
                                 ' The label is green when the frequency matches the list and red
                                 ' otherwise.
-                                If satellite_found = True Then
+                                If satellite_signal_found = True Then
 
-                                    grafico.DrawLine(cor_laranja, 1000 - transponder(trans_count), 0, 1000 - transponder(trans_count), max * scaley)
+                                    grafico.DrawLine(cor_laranja, 1000 - transponder(trans_count), 0, 1000 - transponder(trans_count), transponder_level * scaley)
                                     grafico.DrawString(Format(Val(TextBox1.Text) + Val(TextBox7.Text) + transponder(trans_count) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000, "0.000") & " MHz", New Font("Tahoma", 8), Brushes.LightGreen, New Point(1000 - transponder(trans_count), 5), stringFormat)
                                 Else
-                                    grafico.DrawLine(cor_laranja, 1000 - transponder(trans_count), 0, 1000 - transponder(trans_count), max * scaley)
+                                    grafico.DrawLine(cor_laranja, 1000 - transponder(trans_count), 0, 1000 - transponder(trans_count), transponder_level * scaley)
                                     grafico.DrawString(Format(Val(TextBox1.Text) + Val(TextBox7.Text) + transponder(trans_count) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000, "0.000") & " MHz", New Font("Tahoma", 8), Brushes.Red, New Point(1000 - transponder(trans_count), 5), stringFormat)
                                 End If
                                 trans_count = trans_count + 1
@@ -614,14 +614,14 @@ Partial Public Class Form1
                 If CheckBox10.Checked = True Then
                     grafico.DrawLine(cor_laranja, 0, (maxline - 6) * scaley, 1000, (maxline - 6) * scaley)
 
-                    If (d(i, marker_col) + d(i + 1, marker_col) * 256) * 0.191187 - 87.139634 > (d(f_max, marker_col) + d(f_max + 1, marker_col) * 256) * 0.191187 - 87.139634 - 6 And n_ok = False Then
-                        n_ok = True
+                    If (d(i, marker_col) + d(i + 1, marker_col) * 256) * 0.191187 - 87.139634 > (d(f_max, marker_col) + d(f_max + 1, marker_col) * 256) * 0.191187 - 87.139634 - 6 And f6_passed = False Then
+                        f6_passed = True
                         grafico.DrawLine(cor_laranja, 1000 - x, 0, 1000 - x, 500)
                         temp2 = x
                     End If
 
-                    If (d(i, marker_col) + d(i + 1, marker_col) * 256) * 0.191187 - 87.139634 < (d(f_max, marker_col) + d(f_max + 1, marker_col) * 256) * 0.191187 - 87.139634 - 6 And Val(TextBox1.Text) + x * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 - (Val(TextBox1.Text) + temp2 * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000) > Val(TextBox82.Text) And s_ok = False And n_ok = True Then
-                        s_ok = True
+                    If (d(i, marker_col) + d(i + 1, marker_col) * 256) * 0.191187 - 87.139634 < (d(f_max, marker_col) + d(f_max + 1, marker_col) * 256) * 0.191187 - 87.139634 - 6 And Val(TextBox1.Text) + x * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 - (Val(TextBox1.Text) + temp2 * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000) > Val(TextBox82.Text) And f6_passed_2 = False And f6_passed = True Then
+                        f6_passed_2 = True
                         grafico.DrawLine(cor_laranja, 1000 - x, 0, 1000 - x, 500)
                         temp1 = x
                         TextBox80.Text = Format(Val(TextBox1.Text) + temp1 * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 - (Val(TextBox1.Text) + temp2 * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000), "0.000")
@@ -635,14 +635,14 @@ Partial Public Class Form1
                 If CheckBox11.Checked = True Then
                     grafico.DrawLine(cor_vermelho, 0, (maxline - 60) * scaley, 1000, (maxline - 60) * scaley)
 
-                    If (d(i, marker_col) + d(i + 1, marker_col) * 256) * 0.191187 - 87.139634 > (d(f_max, marker_col) + d(f_max + 1, marker_col) * 256) * 0.191187 - 87.139634 - 60 And ok34 = False Then
-                        ok34 = True
+                    If (d(i, marker_col) + d(i + 1, marker_col) * 256) * 0.191187 - 87.139634 > (d(f_max, marker_col) + d(f_max + 1, marker_col) * 256) * 0.191187 - 87.139634 - 60 And f60_passed = False Then
+                        f60_passed = True
                         grafico.DrawLine(cor_vermelho, 1000 - x, 0, 1000 - x, 500)
                         temp2 = x
                     End If
 
-                    If (d(i, marker_col) + d(i + 1, marker_col) * 256) * 0.191187 - 87.139634 < (d(f_max, marker_col) + d(f_max + 1, marker_col) * 256) * 0.191187 - 87.139634 - 60 And Val(TextBox1.Text) + x * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 - (Val(TextBox1.Text) + temp2 * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000) > Val(TextBox82.Text) And es_ok = False And ok34 = True Then
-                        es_ok = True
+                    If (d(i, marker_col) + d(i + 1, marker_col) * 256) * 0.191187 - 87.139634 < (d(f_max, marker_col) + d(f_max + 1, marker_col) * 256) * 0.191187 - 87.139634 - 60 And Val(TextBox1.Text) + x * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 - (Val(TextBox1.Text) + temp2 * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000) > Val(TextBox82.Text) And f60_passed_2 = False And f60_passed = True Then
+                        f60_passed_2 = True
                         grafico.DrawLine(cor_vermelho, 1000 - x, 0, 1000 - x, 500)
                         temp1 = x
                         TextBox81.Text = Format(Val(TextBox1.Text) + temp1 * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 - (Val(TextBox1.Text) + temp2 * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000), "0.000")
@@ -661,8 +661,8 @@ Partial Public Class Form1
                     If marker_col = 4 Then grafico.FillRectangle(Brushes.Purple, trace4(n).X, trace4(n).Y, 1, 4000)
                     If marker_col = 7 Then grafico.FillRectangle(Brushes.Purple, trace6(n).X, trace6(n).Y, 1, 4000)
                     Dim dbm As Single = (d(i, marker_col) + d(i + 1, marker_col) * 256) * 0.191187 - 87.139634
-                    spacing = spacing + 10 ^ (dbm / 10)
-                    count34 = count34 + 1
+                    total_mW = total_mW + 10 ^ (dbm / 10)
+                    channel_points = channel_points + 1
                 End If
 
 
@@ -672,18 +672,18 @@ Partial Public Class Form1
                         ' Mean linear power times the ratio of the measured width to TextBox24,
                         ' expressed in dB. A mean of -50 dBm (1e-5 mW), a width of 6 MHz and
                         ' TextBox24 = 0.3 give 10 * log10(20 * 1e-5) = -37.0 dB.
-                        Dim ect As Single = 10 * Math.Log10((Val(TextBox81.Text) / Val(TextBox24.Text)) * (1 / count34) * spacing)
-                        grafico.DrawString("Channel Power @-60dB: " & Format(ect, "0.0") & "dB", New Font("Tahoma", 10), Brushes.Red, New Point(800, 460))
+                        Dim channel_power As Single = 10 * Math.Log10((Val(TextBox81.Text) / Val(TextBox24.Text)) * (1 / channel_points) * total_mW)
+                        grafico.DrawString("Channel Power @-60dB: " & Format(channel_power, "0.0") & "dB", New Font("Tahoma", 10), Brushes.Red, New Point(800, 460))
 
                     End If
                     If CheckBox11.Checked = False And CheckBox10.Checked = True And CheckBox9.Checked = False Then
-                        Dim ect As Single = 10 * Math.Log10((Val(TextBox80.Text) / Val(TextBox24.Text)) * (1 / count34) * spacing)
-                        grafico.DrawString("Channel Power @-6dB: " & Format(ect, "0.0") & "dB", New Font("Tahoma", 10), Brushes.Red, New Point(800, 460))
+                        Dim channel_power As Single = 10 * Math.Log10((Val(TextBox80.Text) / Val(TextBox24.Text)) * (1 / channel_points) * total_mW)
+                        grafico.DrawString("Channel Power @-6dB: " & Format(channel_power, "0.0") & "dB", New Font("Tahoma", 10), Brushes.Red, New Point(800, 460))
 
                     End If
                     If CheckBox11.Checked = False And CheckBox10.Checked = False And CheckBox9.Checked = True Then
-                        Dim ect As Single = 10 * Math.Log10((Val(TextBox79.Text) / Val(TextBox24.Text)) * (1 / count34) * spacing)
-                        grafico.DrawString("Channel Power @-3dB: " & Format(ect, "0.0") & "dB", New Font("Tahoma", 10), Brushes.Red, New Point(800, 460))
+                        Dim channel_power As Single = 10 * Math.Log10((Val(TextBox79.Text) / Val(TextBox24.Text)) * (1 / channel_points) * total_mW)
+                        grafico.DrawString("Channel Power @-3dB: " & Format(channel_power, "0.0") & "dB", New Font("Tahoma", 10), Brushes.Red, New Point(800, 460))
 
 
                     End If
@@ -703,19 +703,19 @@ Partial Public Class Form1
             If save_transponder = True Then
                 save_transponder = False
                 Dim s As New SaveFileDialog
-                Dim LogFileToSaveAs268 As String = ""
+                Dim FileToSaveAs3 As String = ""
                 s.DefaultExt = "*.txt"
                 s.Filter = "Text documents (.txt)|*.txt"
                 s.ShowDialog()
-                LogFileToSaveAs268 = s.FileName
-                If LogFileToSaveAs268 <> "" Then
+                FileToSaveAs3 = s.FileName
+                If FileToSaveAs3 <> "" Then
 
-                    Dim LogFile43 As New StreamWriter(LogFileToSaveAs268)
+                    Dim objWriter3 As New StreamWriter(FileToSaveAs3)
 
                     For j = 0 To trans_count - 1
-                        LogFile43.WriteLine(Format(Val(TextBox1.Text) + Val(TextBox7.Text) + transponder(j) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000, "0.000") & " MHz")
+                        objWriter3.WriteLine(Format(Val(TextBox1.Text) + Val(TextBox7.Text) + transponder(j) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000, "0.000") & " MHz")
                     Next
-                    LogFile43.Close()
+                    objWriter3.Close()
 
 
                 End If
@@ -730,26 +730,26 @@ Partial Public Class Form1
                 Next
             End If
 
-            Dim zm As New Pen(Form8.PictureBox7.BackColor)
-            zm.DashStyle = DashStyle.Dash
+            Dim mypen As New Pen(Form8.PictureBox7.BackColor)
+            mypen.DashStyle = DashStyle.Dash
 
-            Dim start_xtal1 As Single
-            Dim end_xtal2 As Single
-            Dim skip_xtal3 As Single
-            start_xtal1 = Val(TextBox1.Text)
-            end_xtal2 = Val(TextBox2.Text)
+            Dim span_start As Single
+            Dim span_stop As Single
+            Dim grid_step As Single
+            span_start = Val(TextBox1.Text)
+            span_stop = Val(TextBox2.Text)
 
             ' The grid step is a tenth of the span, truncated to 0.01 MHz: a 1234.567 MHz span
             ' gives 123.45 MHz.
-            skip_xtal3 = Int(((end_xtal2 - start_xtal1) / 10) * 100) / 100
+            grid_step = Int(((span_stop - span_start) / 10) * 100) / 100
 
             For i = 1 To 10
-                grafico.DrawLine(zm, 100 * i, 0, 100 * i, 500)
+                grafico.DrawLine(mypen, 100 * i, 0, 100 * i, 500)
                 If CheckBox2.Checked = True Then
                     ' Labels sit at 1000 - 100 * i because the display is mirrored.
-                    grafico.DrawString(Replace(Format(Math.Abs(Int((Val(TextBox7.Text) + start_xtal1 + skip_xtal3 * i) * 1000 + 0.5) / 1000), ".000###"), ",", ".") & "MHz", New Font("Tahoma", 8), Brushes.DarkGray, New Point(1000 - 100 * i, 480))
+                    grafico.DrawString(Replace(Format(Math.Abs(Int((Val(TextBox7.Text) + span_start + grid_step * i) * 1000 + 0.5) / 1000), ".000###"), ",", ".") & "MHz", New Font("Tahoma", 8), Brushes.DarkGray, New Point(1000 - 100 * i, 480))
                 Else
-                    grafico.DrawString(Str(Math.Abs(Int((Val(TextBox7.Text) + start_xtal1 + skip_xtal3 * i + 0.5)))) & "MHz", New Font("Tahoma", 12), Brushes.DarkGray, New Point(1000 - 100 * i - 2, 480))
+                    grafico.DrawString(Str(Math.Abs(Int((Val(TextBox7.Text) + span_start + grid_step * i + 0.5)))) & "MHz", New Font("Tahoma", 12), Brushes.DarkGray, New Point(1000 - 100 * i - 2, 480))
                 End If
             Next
 
@@ -757,45 +757,45 @@ Partial Public Class Form1
             ' scales below.
             If Button92.BackColor <> Color.LightGray Or Form6.CheckBox1.Checked = False Then
                 For l = dbmin To dbmax Step (dbmax - dbmin) / 10
-                    grafico.DrawLine(zm, 0, (l - dbmax) * scaley, 1000, (l - dbmax) * scaley)
+                    grafico.DrawLine(mypen, 0, (l - dbmax) * scaley, 1000, (l - dbmax) * scaley)
 
                     If CheckBox2.Checked = True Then
-                        grafico.DrawString(Str(Int(l)) & "dB", New Font("Tahoma", 8), Brushes.DarkGray, New Point(10, (l - dbmax) * scaley))
+                        grafico.DrawString(Str(l) & "dB", New Font("Tahoma", 8), Brushes.DarkGray, New Point(10, (l - dbmax) * scaley))
                     Else
-                        grafico.DrawString(Str(Int(l)) & "dB", New Font("Tahoma", 12), Brushes.DarkGray, New Point(10, (l - dbmax) * scaley))
+                        grafico.DrawString(Str(l) & "dB", New Font("Tahoma", 12), Brushes.DarkGray, New Point(10, (l - dbmax) * scaley))
                     End If
                 Next
             End If
 
             If Button92.BackColor = Color.LightGray And Form6.CheckBox1.Checked = True Then
-                Dim zt As Single = 0
+                Dim scale_value As Single = 0
                 ' Impedance grid of 25 ohm per 50 px, matching 2 px per ohm above.
                 If Form6.CheckBox2.Checked = True Then
-                    Dim aq = 0
+                    Dim grid_y = 0
                     Do
-                        grafico.DrawString(Format(zt, "0") & " Ohm", New Font("Tahoma", 8), Brushes.Gray, New Point(950, 500 - aq))
-                        grafico.DrawLine(zm, 0, aq, 1000, aq)
-                        zt = zt + 25
-                        aq = aq + 50
-                    Loop Until aq > 500
+                        grafico.DrawString(Format(scale_value, "0") & " Ohm", New Font("Tahoma", 8), Brushes.Gray, New Point(950, 500 - grid_y))
+                        grafico.DrawLine(mypen, 0, grid_y, 1000, grid_y)
+                        scale_value = scale_value + 25
+                        grid_y = grid_y + 50
+                    Loop Until grid_y > 500
                 Else
                     ' SWR grid of 0.5 or 5 SWR per 50 px, matching the 100 or 10 px per unit
-                    ' scales. Labels sit at row 500 - aq, so 0.5 lands on row 500, as 550 - 100 *
+                    ' scales. Labels sit at row 500 - grid_y, so 0.5 lands on row 500, as 550 - 100 *
                     ' 0.5 gives.
-                    Dim aq = -50
+                    Dim grid_y = -50
                     Do
                         If Form6.RadioButton17.Checked = True Then
-                            grafico.DrawString(Format(zt, "0.00") & " SWR", New Font("Tahoma", 8), Brushes.Gray, New Point(950, 500 - aq))
-                            zt = zt + 0.5
+                            grafico.DrawString(Format(scale_value, "0.00") & " SWR", New Font("Tahoma", 8), Brushes.Gray, New Point(950, 500 - grid_y))
+                            scale_value = scale_value + 0.5
                         Else
-                            grafico.DrawString(Format(zt, "0.00") & " SWR", New Font("Tahoma", 8), Brushes.Gray, New Point(950, 500 - aq))
-                            zt = zt + 5
+                            grafico.DrawString(Format(scale_value, "0.00") & " SWR", New Font("Tahoma", 8), Brushes.Gray, New Point(950, 500 - grid_y))
+                            scale_value = scale_value + 5
 
                         End If
 
-                        grafico.DrawLine(zm, 0, aq, 1000, aq)
-                        aq = aq + 50
-                    Loop Until aq > 450
+                        grafico.DrawLine(mypen, 0, grid_y, 1000, grid_y)
+                        grid_y = grid_y + 50
+                    Loop Until grid_y > 450
 
                 End If
             End If
@@ -891,9 +891,9 @@ Partial Public Class Form1
                         temp1 = Val(Linia)
                         Linia = Mid(Linia, InStr(Linia, ",") + 1)
 
-                        If temp1 > start_xtal1 And temp1 < end_xtal2 Then
-                            grafico.DrawLine(cor_vermelho, 1000 - ((temp1 - start_xtal1) / (end_xtal2 - start_xtal1) * 1000), 0, 1000 - ((temp1 - start_xtal1) / (end_xtal2 - start_xtal1) * 1000), 500)
-                            grafico.DrawString(Linia, New Font("Tahoma", 8), Brushes.LightGreen, New Point((1000 - ((temp1 - start_xtal1) / (end_xtal2 - start_xtal1) * 1000)), 5), stringFormat)
+                        If temp1 > span_start And temp1 < span_stop Then
+                            grafico.DrawLine(cor_vermelho, 1000 - ((temp1 - span_start) / (span_stop - span_start) * 1000), 0, 1000 - ((temp1 - span_start) / (span_stop - span_start) * 1000), 500)
+                            grafico.DrawString(Linia, New Font("Tahoma", 8), Brushes.LightGreen, New Point((1000 - ((temp1 - span_start) / (span_stop - span_start) * 1000)), 5), stringFormat)
 
                         End If
                     End While
@@ -1054,11 +1054,11 @@ Partial Public Class Form1
             export_trace = False
             save_transponder = False
             Dim s As New SaveFileDialog
-            Dim LogFileToSaveAs554 As String = ""
+            Dim FileToSaveAs4 As String = ""
             s.DefaultExt = "*.txt"
             s.Filter = "Text documents (.csv)|*.csv"
             s.ShowDialog()
-            LogFileToSaveAs554 = s.FileName
+            FileToSaveAs4 = s.FileName
             Dim scaley As Single = IIf(waterfall_full_screen, -100, -500) / (dbmax - dbmin)
             Dim delim As String
             If Form7.RadioButton10.Checked = True Then
@@ -1069,79 +1069,79 @@ Partial Public Class Form1
 
             ' Str always writes a dot as the decimal point, with a leading space for non-negative
             ' numbers, so the delimiter choice does not change the number format.
-            If Form7.RadioButton1.Checked = True And LogFileToSaveAs554 <> "" Then
-                Dim LogFile2 As StreamWriter = New StreamWriter(LogFileToSaveAs554)
-                LogFile2.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported LIVE Trace on " & Now)
-                LogFile2.WriteLine("Frequency" & delim & "dBm")
+            If Form7.RadioButton1.Checked = True And FileToSaveAs4 <> "" Then
+                Dim objWriter4 As StreamWriter = New StreamWriter(FileToSaveAs4)
+                objWriter4.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported LIVE Trace on " & Now)
+                objWriter4.WriteLine("Frequency" & delim & "dBm")
                 For lk = 0 To trace1.Count - 1
 
-                    LogFile2.WriteLine(Str((1000 - trace1(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace1(lk).Y / scaley + dbmax))
+                    objWriter4.WriteLine(Str((1000 - trace1(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace1(lk).Y / scaley + dbmax))
 
                 Next
-                LogFile2.Close()
+                objWriter4.Close()
             Else
-                If (Form7.RadioButton2.Checked = True And LogFileToSaveAs554 <> "") Then
-                    Dim LogFile2 As StreamWriter = New StreamWriter(LogFileToSaveAs554)
-                    LogFile2.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported MIN Trace on " & Now)
-                    LogFile2.WriteLine("Frequency" & delim & "dBm")
+                If (Form7.RadioButton2.Checked = True And FileToSaveAs4 <> "") Then
+                    Dim objWriter4 As StreamWriter = New StreamWriter(FileToSaveAs4)
+                    objWriter4.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported MIN Trace on " & Now)
+                    objWriter4.WriteLine("Frequency" & delim & "dBm")
                     For lk = 0 To trace2.Count - 1
-                        LogFile2.WriteLine(Str((1000 - trace2(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace2(lk).Y / scaley + dbmax))
+                        objWriter4.WriteLine(Str((1000 - trace2(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace2(lk).Y / scaley + dbmax))
 
 
                     Next
-                    LogFile2.Close()
+                    objWriter4.Close()
                 Else
-                    If (Form7.RadioButton3.Checked = True And LogFileToSaveAs554 <> "") Then
-                        Dim LogFile2 As StreamWriter = New StreamWriter(LogFileToSaveAs554)
-                        LogFile2.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported MAX Trace on " & Now)
-                        LogFile2.WriteLine("Frequency" & delim & "dBm")
+                    If (Form7.RadioButton3.Checked = True And FileToSaveAs4 <> "") Then
+                        Dim objWriter4 As StreamWriter = New StreamWriter(FileToSaveAs4)
+                        objWriter4.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported MAX Trace on " & Now)
+                        objWriter4.WriteLine("Frequency" & delim & "dBm")
                         For lk = 0 To trace3.Count - 1
-                            LogFile2.WriteLine(Str((1000 - trace3(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace3(lk).Y / scaley + dbmax))
+                            objWriter4.WriteLine(Str((1000 - trace3(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace3(lk).Y / scaley + dbmax))
 
 
                         Next
-                        LogFile2.Close()
+                        objWriter4.Close()
                     Else
-                        If (Form7.RadioButton4.Checked = True And LogFileToSaveAs554 <> "") Then
-                            Dim LogFile2 As StreamWriter = New StreamWriter(LogFileToSaveAs554)
-                            LogFile2.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported AVG Trace on " & Now)
-                            LogFile2.WriteLine("Frequency" & delim & "dBm")
+                        If (Form7.RadioButton4.Checked = True And FileToSaveAs4 <> "") Then
+                            Dim objWriter4 As StreamWriter = New StreamWriter(FileToSaveAs4)
+                            objWriter4.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported AVG Trace on " & Now)
+                            objWriter4.WriteLine("Frequency" & delim & "dBm")
                             For lk = 0 To trace4.Count - 1
-                                LogFile2.WriteLine(Str((1000 - trace4(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace4(lk).Y / scaley + dbmax))
+                                objWriter4.WriteLine(Str((1000 - trace4(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace4(lk).Y / scaley + dbmax))
 
 
                             Next
-                            LogFile2.Close()
+                            objWriter4.Close()
                         Else
-                            If (Form7.RadioButton5.Checked = True And LogFileToSaveAs554 <> "") Then
+                            If (Form7.RadioButton5.Checked = True And FileToSaveAs4 <> "") Then
                                 If Form6.CheckBox1.Checked = False Then
-                                    Dim LogFile2 As StreamWriter = New StreamWriter(LogFileToSaveAs554)
-                                    LogFile2.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported MATH Trace on " & Now)
-                                    LogFile2.WriteLine("Frequency" & delim & "dBm")
+                                    Dim objWriter4 As StreamWriter = New StreamWriter(FileToSaveAs4)
+                                    objWriter4.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported MATH Trace on " & Now)
+                                    objWriter4.WriteLine("Frequency" & delim & "dBm")
                                     For lk = 0 To trace6.Count - 1
-                                        LogFile2.WriteLine(Str((1000 - trace6(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace6(lk).Y / scaley + dbmax))
+                                        objWriter4.WriteLine(Str((1000 - trace6(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str(trace6(lk).Y / scaley + dbmax))
 
 
                                     Next
-                                    LogFile2.Close()
+                                    objWriter4.Close()
                                 Else
-                                    Dim LogFile2 As StreamWriter = New StreamWriter(LogFileToSaveAs554)
-                                    LogFile2.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported " & IIf(Form6.CheckBox2.Checked, "Impedance", "SWR") & " Trace on " & Now)
-                                    LogFile2.WriteLine("Frequency" & delim & IIf(Form6.CheckBox2.Checked, "Ohm", "SWR"))
+                                    Dim objWriter4 As StreamWriter = New StreamWriter(FileToSaveAs4)
+                                    objWriter4.WriteLine("WELNEFEN Simple Spectrum Analyser - Exported " & IIf(Form6.CheckBox2.Checked, "Impedance", "SWR") & " Trace on " & Now)
+                                    objWriter4.WriteLine("Frequency" & delim & IIf(Form6.CheckBox2.Checked, "Ohm", "SWR"))
                                     For lk = 0 To trace6.Count - 1
                                         If Form6.CheckBox2.Checked = True Then
                                             ' Reverses the impedance plot, 2 px per ohm up from row 500.
-                                            LogFile2.WriteLine(Str((1000 - trace6(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str((500 - trace6(lk).Y) / 2))
+                                            objWriter4.WriteLine(Str((1000 - trace6(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str((500 - trace6(lk).Y) / 2))
                                         ElseIf Form6.RadioButton17.Checked = True Then
                                             ' Reverses the SWR plot formula: row 427.8 gives (550
                                             ' - 427.8) / 100 = 1.222.
-                                            LogFile2.WriteLine(Str((1000 - trace6(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str((550 - trace6(lk).Y) / 100))
+                                            objWriter4.WriteLine(Str((1000 - trace6(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str((550 - trace6(lk).Y) / 100))
                                         Else
-                                            LogFile2.WriteLine(Str((1000 - trace6(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str((550 - trace6(lk).Y) / 10))
+                                            objWriter4.WriteLine(Str((1000 - trace6(lk).X) * (Val(TextBox2.Text) - Val(TextBox1.Text)) / 1000 + Val(TextBox1.Text)) & delim & Str((550 - trace6(lk).Y) / 10))
                                         End If
 
                                     Next
-                                    LogFile2.Close()
+                                    objWriter4.Close()
 
                                 End If
 
