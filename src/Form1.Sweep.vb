@@ -34,11 +34,11 @@ Partial Public Class Form1
 
         ' The relative path puts the file in the working directory. The reader depends on this
         ' order: port, X, Y, then seven spectrum fields only when CheckBox15 is set.
-        Dim re As New StreamWriter("WELNEFEN Simple Spectrum Analyser.ini")
+        Dim ini_writer As New StreamWriter("WELNEFEN Simple Spectrum Analyser.ini")
 
-        re.WriteLine(ComboBox1.Text)
-        re.WriteLine(Me.Location.X)
-        re.WriteLine(Me.Location.Y)
+        ini_writer.WriteLine(ComboBox1.Text)
+        ini_writer.WriteLine(Me.Location.X)
+        ini_writer.WriteLine(Me.Location.Y)
 
 
         '-------------------------------------------------------------
@@ -46,13 +46,13 @@ Partial Public Class Form1
 
         If CheckBox15.Checked = True Then
 
-            re.WriteLine(TextBox1.Text)
-            re.WriteLine(TextBox25.Text)
-            re.WriteLine(TextBox2.Text)
-            re.WriteLine(TextBox26.Text)
-            re.WriteLine(ComboBox8.Text)
-            re.WriteLine(ComboBox5.Text)
-            re.WriteLine(TextBox7.Text)
+            ini_writer.WriteLine(TextBox1.Text)
+            ini_writer.WriteLine(TextBox25.Text)
+            ini_writer.WriteLine(TextBox2.Text)
+            ini_writer.WriteLine(TextBox26.Text)
+            ini_writer.WriteLine(ComboBox8.Text)
+            ini_writer.WriteLine(ComboBox5.Text)
+            ini_writer.WriteLine(TextBox7.Text)
 
 
         End If
@@ -60,7 +60,7 @@ Partial Public Class Form1
 
         '-------------------------------------------------------------
 
-        re.Close()
+        ini_writer.Close()
 
     End Sub
     Private Sub OpenComPort()
@@ -158,12 +158,11 @@ Partial Public Class Form1
 
                     OpenComPort()
 
-                    Dim i1(1) As Byte
-                    Dim datos As Integer
+                    Dim cmd(1) As Byte
                     Dim sweep As String
 
-                    i1(0) = &H8F
-                    i1(1) = &H78
+                    cmd(0) = &H8F
+                    cmd(1) = &H78
 
                     ' Frequencies are sent in units of 10 Hz. With a corrector of 1 and
                     ' calibration 0, 100 MHz gives 10000000.
@@ -215,12 +214,12 @@ Partial Public Class Form1
                     End If
 
                     Dim dummy As Integer = 0
-                    Dim dummy1 As Integer = 0
+                    Dim pair_byte_count As Integer = 0
 
                     If first_time = True Then
-                        ' Only the first byte of i1, &H8F, is written. It goes before every
+                        ' Only the first byte of cmd, &H8F, is written. It goes before every
                         ' command string.
-                        mySerialPort.Write(i1, 0, 1)
+                        mySerialPort.Write(cmd, 0, 1)
                         mySerialPort.Write(sweep)
                         Application.DoEvents()
 
@@ -237,29 +236,23 @@ Partial Public Class Form1
                         first_time = False
                     End If
 
-                    mySerialPort.Write(i1, 0, 1)
+                    mySerialPort.Write(cmd, 0, 1)
                     mySerialPort.Write(sweep)
 
 
-                    Dim dummy_level As Integer = 0
+                    Dim bytes_since_filter As Integer = 0
 
-                    Dim dat1 As Single
 
                     Dim low_level As Integer = 1024
                     Dim high_level As Integer = 0
 
 
-                    Dim datos1 As Integer
-                    Dim datos2 As Integer
 
-                    Dim sumx As Single
-                    Dim read_point As Boolean
 
-                    Dim c, c_min As Single
+                    Dim c As Single
                     Dim cs As Single
                     Dim ct As Single
 
-                    Dim sum As Single
 
                     ' Each point is two bytes, so pairs sit at byte indexes (0,1), (2,3) and so
                     ' on. The loop takes steps*4 bytes, and ReadByte blocks until each byte
@@ -270,9 +263,9 @@ Partial Public Class Form1
                         If Button1.Text <> "STOP" Then dummy = steps * 4
 
                         d(dummy, 1) = mySerialPort.ReadByte()
-                        dummy1 = dummy1 + 1
+                        pair_byte_count = pair_byte_count + 1
 
-                        If dummy1 = 2 Then
+                        If pair_byte_count = 2 Then
 
                             If Val(TextBox90.Text) <> 0 Then
 
@@ -332,18 +325,18 @@ Partial Public Class Form1
                                 d(dummy, 4) = (d(dummy, 4) * avg + d(dummy, 1)) / (avg + 1)
                             End If
 
-                            dummy1 = 0
+                            pair_byte_count = 0
 
                         End If
 
-                        dummy_level = dummy_level + 1
+                        bytes_since_filter = bytes_since_filter + 1
 
 
                         ' The spike filter and satellite matching run every 200 bytes, or on every
                         ' byte when an attenuator value is chosen.
-                        If (dummy_level = 200) Or ComboBox5.Text <> "0" Then
+                        If (bytes_since_filter = 200) Or ComboBox5.Text <> "0" Then
 
-                            dummy_level = 0
+                            bytes_since_filter = 0
 
                             If CheckBox17.Checked = True Then
 
@@ -460,17 +453,17 @@ Partial Public Class Form1
 
                     Dim sum2 As Single = 0
                     Dim a1 As Single = 0
-                    Dim a2 As Single = 9999
-                    Dim a3 As Single = -9999
+                    Dim min_raw As Single = 9999
+                    Dim max_raw As Single = -9999
 
                     For i = 0 To steps * 4 - 4 Step 4
 
                         sum2 = sum2 + d(i, 1) + d(i + 1, 1) * 256
-                        If d(i, trace_selected) + d(i + 1, trace_selected) * 256 < a2 Then a2 = d(i, trace_selected) + d(i + 1, trace_selected) * 256
+                        If d(i, trace_selected) + d(i + 1, trace_selected) * 256 < min_raw Then min_raw = d(i, trace_selected) + d(i + 1, trace_selected) * 256
 
-                        If d(i, trace_selected) + d(i + 1, trace_selected) * 256 > a3 Then
+                        If d(i, trace_selected) + d(i + 1, trace_selected) * 256 > max_raw Then
 
-                            a3 = d(i, trace_selected) + d(i + 1, trace_selected) * 256
+                            max_raw = d(i, trace_selected) + d(i + 1, trace_selected) * 256
                             f_max = i
 
                         End If
@@ -482,13 +475,13 @@ Partial Public Class Form1
                     ' steps that is 2000/4 = 500.
                     sum2 = sum2 / (i / 4)
 
-                    TextBox65.Text = Str(Int((a2 * 0.191187 - 87.139634) * 10) / 10)
-                    TextBox66.Text = Str(Int((a3 * 0.191187 - 87.139634) * 10) / 10)
+                    TextBox65.Text = Str(Int((min_raw * 0.191187 - 87.139634) * 10) / 10)
+                    TextBox66.Text = Str(Int((max_raw * 0.191187 - 87.139634) * 10) / 10)
                     TextBox67.Text = Str(Int((sum2 * 0.191187 - 87.139634) * 10) / 10)
                     ' These are set relative to dbmax, the top of the display.
                     treshold = sum2 * 0.191187 - 87.139634 - dbmax
-                    minline = a2 * 0.191187 - 87.139634 - dbmax
-                    maxline = a3 * 0.191187 - 87.139634 - dbmax
+                    minline = min_raw * 0.191187 - 87.139634 - dbmax
+                    maxline = max_raw * 0.191187 - 87.139634 - dbmax
 
                     '----------------------------------- MODULUL DE LOGGER ------------------------------------
                     ' LOGGER RECORD:
@@ -539,8 +532,7 @@ Partial Public Class Form1
 
 
                     Dim y_data(1000) As Single
-                    Dim i1(1) As Byte
-                    Dim datos1 As Integer
+                    Dim cmd(1) As Byte
 
 
                     start_f = Int(Val(TextBox25.Text) * 1000 * 100 * freq_corrector + calibration)
@@ -551,20 +543,19 @@ Partial Public Class Form1
                         c1 = "0" & c1
                     Loop
 
-                    i1(0) = &H8F
-                    i1(1) = &H78
+                    cmd(0) = &H8F
+                    cmd(1) = &H78
                     Dim sweep As String
                     sweep = "f" & c1
 
 
-                    mySerialPort.Write(i1, 0, 1)
+                    mySerialPort.Write(cmd, 0, 1)
                     mySerialPort.Write(sweep)
                     sweep = "m"
 
 
                     Dim datos2 As Byte
 
-                    Dim c As Integer
 
                     Dim sw As New Stopwatch
 
@@ -581,7 +572,7 @@ Partial Public Class Form1
 
                         For t = 0 To stepps
 
-                            mySerialPort.Write(i1, 0, 1)
+                            mySerialPort.Write(cmd, 0, 1)
 
                             mySerialPort.Write(sweep)
 
@@ -596,13 +587,13 @@ Partial Public Class Form1
 
                         ' This is pixels per dB, negative because y grows downward. With dbmax 0
                         ' and dbmin -100 it is -5, so -20 dB is drawn at y 100.
-                        Dim y_axis_grid As Integer = -500 / (dbmax - dbmin)
+                        Dim scaley As Integer = -500 / (dbmax - dbmin)
                         ReDim trace1(stepps)
 
 
                         For t = 0 To stepps
                             trace1(t).X = t * (1000 / stepps)
-                            trace1(t).Y = y_axis_grid * (y_data(t) * 0.191187 - 87.139634 - dbmax)
+                            trace1(t).Y = scaley * (y_data(t) * 0.191187 - 87.139634 - dbmax)
 
                         Next
 
@@ -621,8 +612,8 @@ Partial Public Class Form1
 
                         For db = dbmin To dbmax Step (dbmax - dbmin) / 10
 
-                            grafico.DrawLine(myPen1, 0, (db - dbmax) * y_axis_grid, 1000, (db - dbmax) * y_axis_grid)
-                            grafico.DrawString(Str(Int(db)) & "dB", New Font("Tahoma", 12), Brushes.DarkGray, New Point(10, (db - dbmax) * y_axis_grid))
+                            grafico.DrawLine(myPen1, 0, (db - dbmax) * scaley, 1000, (db - dbmax) * scaley)
+                            grafico.DrawString(Str(Int(db)) & "dB", New Font("Tahoma", 12), Brushes.DarkGray, New Point(10, (db - dbmax) * scaley))
 
                         Next
                         myPen1.Dispose()
@@ -658,7 +649,7 @@ Partial Public Class Form1
         If e.Button = Windows.Forms.MouseButtons.Right Then
 
             ' Right clicks fill a ring of 10 positions, 0 to 9, and overwrite the oldest.
-            swr_marker(swr_count) = e.X.ToString
+            swr_marker(swr_count) = e.X
             swr_count = swr_count + 1
             If swr_count > 9 Then swr_count = 0
 
@@ -712,20 +703,20 @@ Partial Public Class Form1
 
         old_marker = e.X
 
-        Dim a0, a2 As Single
+        Dim span_start, span_stop As Single
 
-        a0 = Val(TextBox1.Text)
-        a2 = Val(TextBox2.Text)
+        span_start = Val(TextBox1.Text)
+        span_stop = Val(TextBox2.Text)
 
-        Dim a1 As Single = Int((a2 - a0) / 10 * 100) / 100
+        Dim a1 As Single = Int((span_stop - span_start) / 10 * 100) / 100
 
         If Val(TextBox7.Text) < 0 Then
 
-            TextBox59.Text = Replace(Format(Math.Abs(((a2 - a0) * (1000 - old_marker)) / 1000 + a0 + Val(TextBox7.Text)), ".000"), ",", ".")
+            TextBox59.Text = Replace(Format(Math.Abs(((span_stop - span_start) * (1000 - old_marker)) / 1000 + span_start + Val(TextBox7.Text)), ".000"), ",", ".")
 
         Else
 
-            TextBox59.Text = Replace(Format(Math.Abs(((a2 - a0) * old_marker) / 1000 + a0 + Val(TextBox7.Text)), ".000"), ",", ".")
+            TextBox59.Text = Replace(Format(Math.Abs(((span_stop - span_start) * old_marker) / 1000 + span_start + Val(TextBox7.Text)), ".000"), ",", ".")
 
 
         End If

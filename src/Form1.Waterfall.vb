@@ -121,7 +121,6 @@ Partial Public Class Form1
                 Label113.Text = Format(TimeOfDay.Hour, "00") & "H" & Format(TimeOfDay.Minute, "00") & "M" & Format(TimeOfDay.Second, "00") & "S"
             End If
 
-            Dim i As Integer
             Dim pen1(256) As Pen
             Dim y As Single
             Dim scale As Single
@@ -266,7 +265,6 @@ Partial Public Class Form1
                 Label113.Text = Format(TimeOfDay.Hour, "00") & "H" & Format(TimeOfDay.Minute, "00") & "M" & Format(TimeOfDay.Second, "00")
             End If
 
-            Dim i As Integer
             Dim pen1(256) As Pen
             Dim y As Single
             Dim scale As Single
