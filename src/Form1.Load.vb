@@ -487,7 +487,7 @@ end_selection:
             TextBox1.Text = "0.04"
             TextBox2.Text = "160"
 
-            ' freq_corrector is 1 for the ADF and MAX models and 10 for the AD98xx models. It also
+            ' freq_corrector is 1 for the ADF and MAX models and 10 for the AD9xxx models. It also
             ' scales the calibration value read from calibration.ini.
             freq_corrector = 10
 
@@ -772,7 +772,7 @@ end_selection:
             Dim objReader As New System.IO.StreamReader("calibration.ini")
 
             ' The stored value is divided by 10 and scaled by freq_corrector: 25 gives 2.5 for an
-            ' ADF or MAX model and 25 for an AD98xx model.
+            ' ADF or MAX model and 25 for an AD9xxx model.
             calibration = Val(objReader.ReadLine) / 10 * freq_corrector
 
             objReader.Close()

@@ -201,8 +201,7 @@ Partial Public Class Form1
             Next
             avg = 1
             Dim sr As New IO.StreamReader(filenames2, True)
-            Dim inByte() As Byte = {143, 120}
-            Dim frequency As String, j As Integer, k As Integer, x_index As Byte
+            Dim sweep As String, j As Integer, k As Integer, x_index As Byte
             auto_dbmax = 0
             auto_dbmin = 1024
             ' The header order matches what the Record button writes: start, stop, steps.
@@ -221,7 +220,7 @@ Partial Public Class Form1
             While Len(c1) < 9 : c1 = "0" + c1 : End While
             While Len(c2) < 8 : c2 = "0" + c2 : End While
             While Len(c3) < 4 : c3 = "0" + c3 : End While
-            frequency = "x" + c1 + c2 + c3
+            sweep = "x" + c1 + c2 + c3
             j = 0 : k = 0 : db_min = 255 : db_max = 0 : x_index = 0
             Do Until sr.EndOfStream = True
                 ' Each sweep is (steps * 4) - 3 reading lines, 397 for 100 steps, followed by
@@ -264,12 +263,12 @@ Partial Public Class Form1
                         sw.Close()
                     End If
                 End If
-                Dim doit = True : Dim avev, ayb1, maxmax As Single
-                avev = 0 : ayb1 = 9999 : maxmax = -9999
+                Dim doit = True : Dim avev, minmin, maxmax As Single
+                avev = 0 : minmin = 9999 : maxmax = -9999
                 Dim xb As Integer
-                For xb = 0 To (steps * 4) - 4 Step 4          'take 1 sample every 4 samples to save cpu usage
+                For xb = 0 To (steps * 4) - 4 Step 4          'each point takes 4 rows of d
                     avev = avev + d(xb, 1) + d(xb + 1, 1) * 256
-                    If d(xb, 1) + d(xb + 1, 1) * 256 < ayb1 Then ayb1 = d(xb, 1) + d(xb + 1, 1) * 256
+                    If d(xb, 1) + d(xb + 1, 1) * 256 < minmin Then minmin = d(xb, 1) + d(xb + 1, 1) * 256
                     If d(xb, 1) + d(xb + 1, 1) * 256 > maxmax Then maxmax = d(xb, 1) + d(xb + 1, 1) * 256
                 Next
                 ' xb ends one step past the last sample, so xb / 4 is the number of samples taken:
@@ -277,12 +276,12 @@ Partial Public Class Form1
                 avev = avev / (xb / 4)
                 ' The same linear conversion is applied to all three readings, and Int rounds down
                 ' to 0.1 dB: reading 200 gives -48.90, which shows as -49.
-                TextBox65.Text = Str(Int(((ayb1 * 0.191187) - 87.139634) * 10) / 10)
+                TextBox65.Text = Str(Int(((minmin * 0.191187) - 87.139634) * 10) / 10)
                 TextBox66.Text = Str(Int(((maxmax * 0.191187) - 87.139634) * 10) / 10)
                 TextBox67.Text = Str(Int(((avev * 0.191187) - 87.139634) * 10) / 10)
                 ' These lines use the same conversion, taken relative to dbmax.
                 treshold = (avev * 0.191187) - 87.139634 - dbmax
-                minline = (ayb1 * 0.191187) - 87.139634 - dbmax
+                minline = (minmin * 0.191187) - 87.139634 - dbmax
                 maxline = (maxmax * 0.191187) - 87.139634 - dbmax
 
                 ' A negative TextBox7 value selects the inverted waterfall.
@@ -379,7 +378,7 @@ Partial Public Class Form1
         ' second fills the rows. Each record is four lines after a three-line header.
         Dim tpoint2(number - 1, 3) As String
         Dim i As Integer = 0
-        Dim inv3 As String, inv4 As Single, inv5 As String
+        Dim power_dbm As Single, inv5 As String
         ' Power is scaled onto 0..256 for the icon name. With min -90 and max -40, mult is 5.12,
         ' so -65 gives 128.png.
         Dim mult As Single = 256 / (maxdb - mindb)
@@ -388,14 +387,13 @@ Partial Public Class Form1
         Dim ii As Integer = 0
         Label81.Text = sr2.ReadLine + " MHz" : Label82.Text = sr2.ReadLine : inv = sr2.ReadLine
         While i <= number - 1
-            inv3 = sr2.ReadLine
-            inv4 = Val(Replace(inv3, ",", "."))
+            power_dbm = Val(Replace(sr2.ReadLine, ",", "."))
             tpoint2(ii, 0) = sr2.ReadLine
             tpoint2(ii, 1) = sr2.ReadLine
-            tpoint2(ii, 2) = Format(inv4, "00.0") + " dBm"
+            tpoint2(ii, 2) = Format(power_dbm, "00.0") + " dBm"
             inv5 = sr2.ReadLine
-            tpoint2(ii, 3) = Format(((inv4 - mindb) * mult), "000") + ".png"
-            ListBox1.Items.Add(Format(i, "000") + "   " + tpoint2(ii, 0) + "   " + tpoint2(ii, 1) + "      " + Format(inv4, "00.0") + " dbm")
+            tpoint2(ii, 3) = Format(((power_dbm - mindb) * mult), "000") + ".png"
+            ListBox1.Items.Add(Format(i, "000") + "   " + tpoint2(ii, 0) + "   " + tpoint2(ii, 1) + "      " + Format(power_dbm, "00.0") + " dbm")
             ' A record with a zero coordinate does not advance ii, so the next record overwrites
             ' its row. The list still shows every record, numbered by i.
             If Val(tpoint2(ii, 0)) <> 0 And Val(tpoint2(ii, 1)) <> 0 Then

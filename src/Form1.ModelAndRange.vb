@@ -50,7 +50,7 @@ Partial Public Class Form1
             freq_corrector = 1
         End If
 
-        ' The three AD98xx entries are the only ones that set freq_corrector to 10.
+        ' The three AD9xxx entries are the only ones that set freq_corrector to 10.
         If ComboBox4.Text = "AD9951 (40KHz-160MHz)" Then
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\SMA Simple Spectrum", "ADF Version", "AD9951")
             min_freq = 0.04

@@ -213,7 +213,7 @@ End Sub
 Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
     Dim c As Integer
     Dim toSend, digits As String
-    Dim f() As Byte = {143, 120}
+    Dim cmd() As Byte = {143, 120}
     Dim i As Integer = 1
 
     ' Ticks do nothing while live spectrum is running or once the sweep has been stopped.
@@ -232,8 +232,8 @@ Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventAr
     Debug.Print(toSend)
 
     OpenComPort()
-    ' Only the first byte of f is written, ahead of the text command.
-    mySerialPort.Write(f, 0, 1)
+    ' Only the first byte of cmd is written, ahead of the text command.
+    mySerialPort.Write(cmd, 0, 1)
     mySerialPort.Write(toSend)
 
     current_freq = current_freq + step_freq
@@ -254,7 +254,7 @@ End Sub
 
 Private Sub Button34_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button34.Click
     Dim toSend2 As String
-    Dim b2() As Byte
+    Dim cmd() As Byte
     If Button1.Text = "STOP" Then Exit Sub
     ' While a sweep is running, this button only stops it and measures nothing.
     If Button33.Text = "STOP" Then Timer3.Enabled = False : CloseComPort() : Button33.Text = "START" : Exit Sub
@@ -262,7 +262,7 @@ Private Sub Button34_Click(ByVal sender As System.Object, ByVal e As System.Even
     start_freq = Val(TextBox23.Text)
     end_freq = Val(TextBox22.Text)
     If start_freq < min_freq Or start_freq > end_freq Or end_freq > max_freq Or end_freq <= start_freq Then MsgBox("Invalid parameters!", vbCritical) : Exit Sub
-    b2 = New Byte() {143, 120}
+    cmd = New Byte() {143, 120}
     ' DoEvents in the read loop lets clicks through. The button stays disabled until the result is
     ' shown, so a second measurement cannot start mid-read.
     Button34.Enabled = False : Button34.BackColor = Color.Red
@@ -309,7 +309,7 @@ Private Sub Button34_Click(ByVal sender As System.Object, ByVal e As System.Even
     Debug.Print(toSend2)
 
     OpenComPort()
-    mySerialPort.Write(b2, 0, 1)
+    mySerialPort.Write(cmd, 0, 1)
     mySerialPort.Write(toSend2)
 
     Dim yy As Integer = 0

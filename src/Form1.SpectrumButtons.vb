@@ -27,7 +27,7 @@ Partial Public Class Form1
         ' stop.
         marker = 0
         marker1 = 1000
-        ' Clears indices 1 to 4000 of every trace column, with column 2 set to 255 rather than 0.
+        ' Clears indices 1 to 4000 of trace columns 1 to 4, with column 2 set to 255 rather than 0.
         For scn = 1 To 4000
             d(scn, 1) = 0
             d(scn, 2) = 255
@@ -389,23 +389,23 @@ r:
         Button9.BackColor = Color.Green
         Button90.Enabled = True
         CloseComPort()
-        Dim myPortEncoding As Byte() = New Byte() {143, 120}
+        Dim cmd As Byte() = New Byte() {143, 120}
         ' The ten digit labels, most significant first, form one number, and the calibration term
         ' is added to it. Str puts a leading space before positive numbers, so the result is
         ' trimmed before padding.
-        Dim i As String = Trim(Str((Val(Label23.Text & Label22.Text & Label21.Text & Label13.Text & Label14.Text & Label15.Text & Label16.Text & Label17.Text & Label18.Text & Label19.Text) + calibration * 10 * freq_corrector)))
+        Dim toSend As String = Trim(Str((Val(Label23.Text & Label22.Text & Label21.Text & Label13.Text & Label14.Text & Label15.Text & Label16.Text & Label17.Text & Label18.Text & Label19.Text) + calibration * 10 * freq_corrector)))
         ' Left-pads to ten characters, e.g. 100000000 becomes "0100000000" and is sent as
         ' "f0100000000". A value longer than ten digits is sent unpadded.
-        While Len(i) < 10
+        While Len(toSend) < 10
 
-            i = "0" & i
+            toSend = "0" & toSend
         End While
-        i = "f" & i
-        Debug.Print(i)
+        toSend = "f" & toSend
+        Debug.Print(toSend)
         OpenComPort()
         ' Only the first byte of the array is written, ahead of the command text.
-        mySerialPort.Write(myPortEncoding, 0, 1)
-        mySerialPort.Write(i)
+        mySerialPort.Write(cmd, 0, 1)
+        mySerialPort.Write(toSend)
         CloseComPort()
     End Sub
 
@@ -414,12 +414,12 @@ r:
         Button9.Enabled = True
         Button9.BackColor = Color.Transparent
         CloseComPort()
-        Dim myPortEncoding As Byte() = New Byte() {143, 120}
-        Dim i As String = "x440000000001000000001"
-        Debug.Print(i)
+        Dim cmd As Byte() = New Byte() {143, 120}
+        Dim toSend As String = "x440000000001000000001"
+        Debug.Print(toSend)
         OpenComPort()
-        mySerialPort.Write(myPortEncoding, 0, 1)
-        mySerialPort.Write(i)
+        mySerialPort.Write(cmd, 0, 1)
+        mySerialPort.Write(toSend)
         CloseComPort()
     End Sub
 

@@ -270,7 +270,7 @@ Partial Public Class Form1
                 ' The cid must equal the ContentId set below, or the screenshot is attached but
                 ' not shown inline.
                 .Body &= "<br/><img alt="""" src=""cid:image1"">"
-                ''complete path to the image
+                ''path to the image
                 Dim filePath As String = "alarm.png"
                 ' The view is built from the Body text as it stands now, so the img tag has to be
                 ' appended first.
