@@ -214,31 +214,31 @@ Partial Public Class Form1
             grafico4.DrawLine(cor_verde, x, 180 + 0 - (Rnd() * 20), x, 200 + 0)
         Next
 
-        Dim freq As Integer
+        Dim fundamental_x As Integer
         ' The fundamental's pixel x is rounded to an Integer. Harmonics are drawn at whole
         ' multiples of it, so the rounding error grows up to five times at the 5th marker.
-        freq = Val(TextBox84.Text.Replace(" ", "")) / 1000000 * ratiox
+        fundamental_x = Val(TextBox84.Text.Replace(" ", "")) / 1000000 * ratiox
 
 
-        grafico4.DrawLine(cor_verde, (freq * 1) - 1, 24, (freq * 1) - 1, 200)
-        grafico4.DrawLine(cor_verde, (freq * 1) + 0, 20, (freq * 1) + 0, 200)
-        grafico4.DrawLine(cor_verde, (freq * 1) + 1, 24, (freq * 1) + 1, 200)
+        grafico4.DrawLine(cor_verde, (fundamental_x * 1) - 1, 24, (fundamental_x * 1) - 1, 200)
+        grafico4.DrawLine(cor_verde, (fundamental_x * 1) + 0, 20, (fundamental_x * 1) + 0, 200)
+        grafico4.DrawLine(cor_verde, (fundamental_x * 1) + 1, 24, (fundamental_x * 1) + 1, 200)
 
-        grafico4.DrawLine(cor_verde, (freq * 2) - 1, 84, (freq * 2) - 1, 200)
-        grafico4.DrawLine(cor_verde, (freq * 2), 80, (freq * 2), 200)
-        grafico4.DrawLine(cor_verde, (freq * 2) + 1, 84, (freq * 2) + 1, 200)
+        grafico4.DrawLine(cor_verde, (fundamental_x * 2) - 1, 84, (fundamental_x * 2) - 1, 200)
+        grafico4.DrawLine(cor_verde, (fundamental_x * 2), 80, (fundamental_x * 2), 200)
+        grafico4.DrawLine(cor_verde, (fundamental_x * 2) + 1, 84, (fundamental_x * 2) + 1, 200)
 
-        grafico4.DrawLine(cor_verde, (freq * 3) - 1, 24, (freq * 3) - 1, 200)
-        grafico4.DrawLine(cor_verde, (freq * 3), 20, (freq * 3), 200)
-        grafico4.DrawLine(cor_verde, (freq * 3) + 1, 24, (freq * 3) + 1, 200)
+        grafico4.DrawLine(cor_verde, (fundamental_x * 3) - 1, 24, (fundamental_x * 3) - 1, 200)
+        grafico4.DrawLine(cor_verde, (fundamental_x * 3), 20, (fundamental_x * 3), 200)
+        grafico4.DrawLine(cor_verde, (fundamental_x * 3) + 1, 24, (fundamental_x * 3) + 1, 200)
 
-        grafico4.DrawLine(cor_verde, (freq * 4) - 1, 84, (freq * 4) - 1, 200)
-        grafico4.DrawLine(cor_verde, (freq * 4), 80, (freq * 4), 200)
-        grafico4.DrawLine(cor_verde, (freq * 4) + 1, 84, (freq * 4) + 1, 200)
+        grafico4.DrawLine(cor_verde, (fundamental_x * 4) - 1, 84, (fundamental_x * 4) - 1, 200)
+        grafico4.DrawLine(cor_verde, (fundamental_x * 4), 80, (fundamental_x * 4), 200)
+        grafico4.DrawLine(cor_verde, (fundamental_x * 4) + 1, 84, (fundamental_x * 4) + 1, 200)
 
-        grafico4.DrawLine(cor_verde, (freq * 5) - 1, 24, (freq * 5) - 1, 200)
-        grafico4.DrawLine(cor_verde, (freq * 5), 20, (freq * 5), 200)
-        grafico4.DrawLine(cor_verde, (freq * 5) + 1, 24, (freq * 5) + 1, 200)
+        grafico4.DrawLine(cor_verde, (fundamental_x * 5) - 1, 24, (fundamental_x * 5) - 1, 200)
+        grafico4.DrawLine(cor_verde, (fundamental_x * 5), 20, (fundamental_x * 5), 200)
+        grafico4.DrawLine(cor_verde, (fundamental_x * 5) + 1, 24, (fundamental_x * 5) + 1, 200)
 
         For x = 0 To 9
             ' Each 100 px step covers (max - min) * 5 / 10 MHz from an origin of 0, and the label
@@ -247,11 +247,11 @@ Partial Public Class Form1
             grafico4.DrawString(Trim(Str(Int(((max_freq - min_freq) * 5 / 10) * x / 1000 + 0.5))) & "GHz", New Font("Tahoma", 10), blackbrush, New Point(x * 100, 180))
         Next
 
-        grafico4.DrawString("F", New Font("Tahoma", 10), whitebrush, New Point(freq * 1, 10))
-        grafico4.DrawString("2", New Font("Tahoma", 10), redbrush, New Point(freq * 2, 10))
-        grafico4.DrawString("3", New Font("Tahoma", 10), orangebrush, New Point(freq * 3, 10))
-        grafico4.DrawString("4", New Font("Tahoma", 10), yellowbrush, New Point(freq * 4, 10))
-        grafico4.DrawString("5", New Font("Tahoma", 10), pinkbrush, New Point(freq * 5, 10))
+        grafico4.DrawString("F", New Font("Tahoma", 10), whitebrush, New Point(fundamental_x * 1, 10))
+        grafico4.DrawString("2", New Font("Tahoma", 10), redbrush, New Point(fundamental_x * 2, 10))
+        grafico4.DrawString("3", New Font("Tahoma", 10), orangebrush, New Point(fundamental_x * 3, 10))
+        grafico4.DrawString("4", New Font("Tahoma", 10), yellowbrush, New Point(fundamental_x * 4, 10))
+        grafico4.DrawString("5", New Font("Tahoma", 10), pinkbrush, New Point(fundamental_x * 5, 10))
 
         PictureBox10.Image = bmp4
         blackbrush.Dispose() : bluebrush.Dispose() : redbrush.Dispose() : orangebrush.Dispose() : yellowbrush.Dispose() : pinkbrush.Dispose() : whitebrush.Dispose()
@@ -279,7 +279,7 @@ Partial Public Class Form1
         Dim tunefreq As Double
         ' The scroll value is taken as the fundamental in MHz and converted to Hz. Writing
         ' TextBox87 or TextBox88 may trigger their handlers, which recompute the same values.
-        tunefreq = CDbl(Str(HScrollBar2.Value)) * 1000000
+        tunefreq = CDbl(HScrollBar2.Value) * 1000000
         TextBox84.BackColor = Color.LimeGreen
         TextBox84.Text = Format((tunefreq * 1), "## ### ### ###")
         TextBox85.Text = Format((tunefreq * 2), "## ### ### ###")

@@ -14,8 +14,6 @@ Imports System.Drawing.Printing
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    'Required by the Windows Form Designer
-
     Private Sub ListBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox3.SelectedIndexChanged
 
         Dim s As String
@@ -29,38 +27,37 @@ Partial Public Class Form1
     Private Sub Button102_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button102.Click
 
         ' Val returns 0 for text that is not a number, so such input skips everything through the
-        ' sin > 0 check.
+        ' cable_length > 0 check.
         Dim s As String = InputBox("Enter the length Of your cable In meter", "Calculation Of v/c")
         s = Replace(s, ",", ".")
-        Dim sin As Single
-        sin = Val(s)
+        Dim cable_length As Single
+        cable_length = Val(s)
 
-        Dim sre As Single
-        sre = 0
+        Dim vc_percent As Single
+        vc_percent = 0
 
-        If sin > 0 Then
+        If cable_length > 0 Then
             ' v/c in percent from twice the cable length times TextBox6 in MHz over the speed of
             ' light, truncated by Int. Example: 10 m and 10 give 2*10*10e6/299792458*100 = 66.7,
             ' so 66.
-            sre = Int(2 * sin * (Val(TextBox6.Text) * 1000000) / 299792458 * 100)
+            vc_percent = Int(2 * cable_length * (Val(TextBox6.Text) * 1000000) / 299792458 * 100)
 
             ' Only whole percents from 1 to 100 are accepted. Anything else aborts before the
             ' value is shown or stored.
-            If (sre < 1) Or (sre > 100) Then
+            If (vc_percent < 1) Or (vc_percent > 100) Then
                 MsgBox("The calculated v/c ratio Is invalid. Please confirm the cable length And Set Marker 1 And Marker 2 correctly!", MsgBoxStyle.Critical)
                 Exit Sub
             End If
-            MsgBox("The v/c ratio Of your cable Is" + Str(sre) + "%")
+            MsgBox("The v/c ratio Of your cable Is" + Str(vc_percent) + "%")
 
-            TextBox83.Text = Trim(Str(sre))
+            TextBox83.Text = Trim(Str(vc_percent))
 
             If File.Exists("Reflectometer VoP.ini") Then
 
                 Dim a As Integer
                 a = MsgBox("Do you want To add this v/c To the cable database?", MsgBoxStyle.YesNo)
 
-                ' 6 is the Yes result of MsgBox.
-                If (a = 6) Then
+                If (a = vbYes) Then
 
                     ' The file is opened for append before the name is asked, so every exit path
                     ' must close it.
@@ -83,7 +80,7 @@ Partial Public Class Form1
                         s1 = s1 + " "
                     End While
 
-                    s1 = s1 + ";" + Trim(Str(sre)) + "%"
+                    s1 = s1 + ";" + Trim(Str(vc_percent)) + "%"
 
 
                     sw.WriteLine(s1)
@@ -99,18 +96,12 @@ Partial Public Class Form1
                     s2 = sr.ReadLine
                     s2 = sr.ReadLine
 
-                    Dim i1 As Double
-                    i1 = Val(Mid(s2, InStr(s2, ";") + 1))
-
-                    TextBox83.Text = Trim(Str(i1))
+                    TextBox83.Text = Trim(Str(Val(Mid(s2, InStr(s2, ";") + 1))))
 
                     ListBox3.Items.Add(s2)
 
-                    Dim s3 As String
-
                     Do Until sr.EndOfStream = True
-                        s3 = sr.ReadLine
-                        ListBox3.Items.Add(s3)
+                        ListBox3.Items.Add(sr.ReadLine)
                     Loop
                     sr.Close()
 
