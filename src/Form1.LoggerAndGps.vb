@@ -209,18 +209,18 @@ Partial Public Class Form1
             TextBox2.Text = sr.ReadLine : end_f = Val(TextBox2.Text)
             steps = Val(sr.ReadLine)
             ComboBox8.Text = steps
-            c3 = steps.ToString
+            steps_digits = steps.ToString
             ' The step count read from the file is held between 100 and 1000.
-            If c3 < 100 Then c3 = 100
-            If c3 > 1000 Then c3 = 1000
-            steps = c3
+            If steps_digits < 100 Then steps_digits = 100
+            If steps_digits > 1000 Then steps_digits = 1000
+            steps = steps_digits
             increment = Int((end_f - start_f) / steps)
-            c1 = start_f.ToString
-            c2 = increment.ToString
-            While Len(c1) < 9 : c1 = "0" + c1 : End While
-            While Len(c2) < 8 : c2 = "0" + c2 : End While
-            While Len(c3) < 4 : c3 = "0" + c3 : End While
-            sweep = "x" + c1 + c2 + c3
+            start_digits = start_f.ToString
+            increment_digits = increment.ToString
+            While Len(start_digits) < 9 : start_digits = "0" + start_digits : End While
+            While Len(increment_digits) < 8 : increment_digits = "0" + increment_digits : End While
+            While Len(steps_digits) < 4 : steps_digits = "0" + steps_digits : End While
+            sweep = "x" + start_digits + increment_digits + steps_digits
             j = 0 : k = 0 : db_min = 255 : db_max = 0 : x_index = 0
             Do Until sr.EndOfStream = True
                 ' Each sweep is (steps * 4) - 3 reading lines, 397 for 100 steps, followed by

@@ -294,8 +294,8 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' Toggles full-screen waterfall. Each toggle clears one drawing surface and resets wx and m.
-    ''' Label113 records the switch time in the form 14H05M09.
+    ''' Toggles full-screen waterfall. Each toggle clears one drawing surface and resets wx and
+    ''' waterfall_row. Label113 records the switch time in the form 14H05M09.
     ''' </summary>
     Private Sub PictureBox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.Click
 
@@ -305,11 +305,11 @@ Partial Public Class Form1
         If waterfall_full_screen = True Then
             waterfall_full_screen = False
             grafico2.Clear(Color.Black)
-            m = 0
+            waterfall_row = 0
         Else
             waterfall_full_screen = True
             grafico.Clear(Color.Black)
-            m = 0
+            waterfall_row = 0
         End If
 
 

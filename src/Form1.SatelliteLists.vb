@@ -73,7 +73,7 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' Column layout per satellite list: row 0 is the display name, row 1 the row index, rows
-    ''' 2..150 frequencies; 8 columns per file, so 125 files fill all 1001 columns.
+    ''' 2..150 frequencies; 8 columns per file, so 125 files fill columns 0 to 999.
     ''' </summary>
     Dim transponder_list(150, 1000) As String
     Dim satellite_found As String = ""
@@ -182,14 +182,14 @@ Partial Public Class Form1
         Dim k1, k2, k3, k4, k5, k6, k7, k8 As Integer
         Dim count4 As Integer = 0
         '---------------------------------------------------
-        Dim satellite_order As String = ""
-        Dim temp_sort As Single = 0
+        Dim channel_fields As String = ""
+        Dim orbital_position As Single = 0
 
         Dim dir_code As String = ""
 
 
-        Dim ref_band As Integer = Val(TextBox78.Text)
-        Dim ref_band2 As Integer = Val(TextBox77.Text)
+        Dim ku_min_symbol_rate As Integer = Val(TextBox78.Text)
+        Dim c_min_symbol_rate As Integer = Val(TextBox77.Text)
 
 
         For Each afile In filesselected
@@ -204,15 +204,15 @@ Partial Public Class Form1
 
             temp = objReader.ReadLine()
             ' The first two characters are skipped; the rest is in tenths of a degree.
-            temp_sort = Val(Mid(temp, 3))
+            orbital_position = Val(Mid(temp, 3))
 
-            If temp_sort < 1800 Then
+            If orbital_position < 1800 Then
                 ' Below 1800 is East, e.g. 192 gives 19.2E; otherwise West, e.g. 3300 gives 360 -
                 ' 330 = 30.0W. The comma swap keeps a dot under locales that format decimals with
                 ' a comma.
-                dir_code = "(" & Replace(Trim(Format(temp_sort / 10, ".0")), ",", ".") & "E) - "
+                dir_code = "(" & Replace(Trim(Format(orbital_position / 10, ".0")), ",", ".") & "E) - "
             Else
-                dir_code = "(" & Replace(Trim(Format(360 - (temp_sort / 10), ".0")), ",", ".") & "W) - "
+                dir_code = "(" & Replace(Trim(Format(360 - (orbital_position / 10), ".0")), ",", ".") & "W) - "
             End If
 
             ' The line after the position gives the name, again with its first two characters
@@ -253,7 +253,7 @@ Partial Public Class Form1
                 temp = objReader.ReadLine()
                 'Especifica o satelite para o output
 
-                satellite_order = Mid(temp, InStr(temp, ",") + 1)
+                channel_fields = Mid(temp, InStr(temp, ",") + 1)
 
                 'row 0 tem que ser o satelite
                 'row number is transponder number
@@ -263,7 +263,7 @@ Partial Public Class Form1
                     'ku band aqui
 
                     'ku low band V
-                    If Val(Mid(satellite_order, InStr(satellite_order, ",") + 1)) >= ref_band Then
+                    If Val(Mid(channel_fields, InStr(channel_fields, ",") + 1)) >= ku_min_symbol_rate Then
 
                         If (InStr(temp, ",V,") > 0) And (Val(Mid(temp, InStr(temp, "=") + 1)) < 11700) Then
 
@@ -316,7 +316,7 @@ Partial Public Class Form1
                     'C band aqui
 
                     'v -----------------------------------------------------------
-                    If Val(Mid(satellite_order, InStr(satellite_order, ",") + 1)) >= ref_band2 Then
+                    If Val(Mid(channel_fields, InStr(channel_fields, ",") + 1)) >= c_min_symbol_rate Then
 
                         If (InStr(temp, ",V,") > 0) Then
 
@@ -392,7 +392,7 @@ Partial Public Class Form1
     Dim error_map_data(4000, 100) As Single
     Dim w(4000, 500) As Single
 
-    Dim m As Integer = 0
+    Dim waterfall_row As Integer = 0
 
     Dim freq_corrector As Integer = 1
     Dim calibration As Single = 0

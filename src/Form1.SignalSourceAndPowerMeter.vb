@@ -277,32 +277,32 @@ Private Sub Button34_Click(ByVal sender As System.Object, ByVal e As System.Even
     steps = Math.Min(Math.Max(Val(ComboBox2.Text), 100), 1000)
     increment = Int((end_f - start_f) / steps)
 
-    c1 = start_f.ToString
-    c2 = increment.ToString
-    c3 = steps.ToString
+    start_digits = start_f.ToString
+    increment_digits = increment.ToString
+    steps_digits = steps.ToString
 
-    If c3 < 100 Then c3 = 100
-    If c3 > 1000 Then c3 = 1000
+    If steps_digits < 100 Then steps_digits = 100
+    If steps_digits > 1000 Then steps_digits = 1000
 
     ' The command uses fixed-width fields: start is 9 digits, increment 8 and count 4.
-    While Len(c1) < 9
-        c1 = "0" + c1
+    While Len(start_digits) < 9
+        start_digits = "0" + start_digits
     End While
-    While Len(c2) < 8
-        c2 = "0" + c2
+    While Len(increment_digits) < 8
+        increment_digits = "0" + increment_digits
     End While
-    While Len(c3) < 4
-        c3 = "0" + c3
+    While Len(steps_digits) < 4
+        steps_digits = "0" + steps_digits
     End While
 
     If ComboBox4.Text = "LTDZ 35-4400M with ADF4351" Then
         ' This module model takes an extra trailing "10" after the count. Other models use the "x"
         ' command without it.
-        toSend2 = "a" + c1 + c2 + c3 + "10"
+        toSend2 = "a" + start_digits + increment_digits + steps_digits + "10"
 
     Else
 
-        toSend2 = "x" + c1 + c2 + c3
+        toSend2 = "x" + start_digits + increment_digits + steps_digits
 
     End If
 

@@ -171,45 +171,45 @@ Partial Public Class Form1
 
                     steps = Val(ComboBox8.Text)
 
-                    c3 = steps.ToString
+                    steps_digits = steps.ToString
 
                     ' Steps are held between 100 and 1000.
-                    If c3 < 100 Then c3 = 100
-                    If c3 > 1000 Then c3 = 1000
+                    If steps_digits < 100 Then steps_digits = 100
+                    If steps_digits > 1000 Then steps_digits = 1000
 
-                    steps = CInt(c3)
+                    steps = CInt(steps_digits)
 
                     ' Example: 100 to 200 MHz with 500 steps gives an increment of 20000, sent as
                     ' "00020000".
                     increment = Int((end_f - start_f) / steps)
 
-                    c1 = start_f.ToString
-                    c2 = increment.ToString
+                    start_digits = start_f.ToString
+                    increment_digits = increment.ToString
 
                     ' The command needs fixed-width fields: start 9 digits, increment 8, steps 4.
                     ' The example above gives "x" & "010000000" & "00020000" & "0500".
-                    Do While Len(c1) < 9
-                        c1 = "0" & c1
+                    Do While Len(start_digits) < 9
+                        start_digits = "0" & start_digits
                     Loop
 
-                    Do While Len(c2) < 8
-                        c2 = "0" & c2
+                    Do While Len(increment_digits) < 8
+                        increment_digits = "0" & increment_digits
                     Loop
 
-                    Do While Len(c3) < 4
-                        c3 = "0" & c3
+                    Do While Len(steps_digits) < 4
+                        steps_digits = "0" & steps_digits
                     Loop
 
                     If ComboBox5.Text = "0" Then
                         If ComboBox4.Text = "LTDZ 35-4400M with ADF4351" Then
                             ' default ADF4351 attenuator set:
-                            sweep = ("a" & c1 & c2 & c3 & "10")
+                            sweep = ("a" & start_digits & increment_digits & steps_digits & "10")
                         Else
-                            sweep = ("x" & c1 & c2 & c3)
+                            sweep = ("x" & start_digits & increment_digits & steps_digits)
                         End If
 
                     Else
-                        sweep = ("a" & c1 & c2 & c3 & ComboBox5.Text)
+                        sweep = ("a" & start_digits & increment_digits & steps_digits & ComboBox5.Text)
 
                     End If
 
@@ -537,16 +537,16 @@ Partial Public Class Form1
 
                     start_f = Int(Val(TextBox25.Text) * 1000 * 100 * freq_corrector + calibration)
 
-                    c1 = start_f.ToString
+                    start_digits = start_f.ToString
 
-                    Do While Len(c1) < 9
-                        c1 = "0" & c1
+                    Do While Len(start_digits) < 9
+                        start_digits = "0" & start_digits
                     Loop
 
                     cmd(0) = &H8F
                     cmd(1) = &H78
                     Dim sweep As String
-                    sweep = "f" & c1
+                    sweep = "f" & start_digits
 
 
                     mySerialPort.Write(cmd, 0, 1)

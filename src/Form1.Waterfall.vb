@@ -64,7 +64,7 @@ Partial Public Class Form1
                 xn = x + 1000 / steps
                 ' Combines the two bytes into the raw value, applies the fixed linear conversion,
                 ' then measures it relative to dbmax.
-                y = scale * (((((w(frequencia, m) + w(frequencia + 1, m) * 256) * (0.191187)) - 87.139634)) - dbmax)
+                y = scale * (((((w(frequencia, waterfall_row) + w(frequencia + 1, waterfall_row) * 256) * (0.191187)) - 87.139634)) - dbmax)
 
                 ' Clamping keeps 255 - y inside the 0-255 range of colormap.
                 If y < 0 Then
@@ -76,7 +76,7 @@ Partial Public Class Form1
                 End If
 
                 Dim pen2 As New Pen(colormap(255 - y))
-                grafico2.DrawLine(pen2, x, m + 0, xn, m + 0)
+                grafico2.DrawLine(pen2, x, waterfall_row + 0, xn, waterfall_row + 0)
                 pen2.Dispose()
 
                 x = x + 1000 / steps
@@ -85,12 +85,12 @@ Partial Public Class Form1
 
             ' The marker line one row below the new row shows where the next sweep will go. At the
             ' last row it lands one past it, so the bitmap needs that extra row.
-            grafico2.DrawLine(cor_verde_escuro, 0, m + 1, 1000, m + 1)
+            grafico2.DrawLine(cor_verde_escuro, 0, waterfall_row + 1, 1000, waterfall_row + 1)
 
-            m = m + 1
+            waterfall_row = waterfall_row + 1
 
-            If m > 100 Then
-                m = 0
+            If waterfall_row > 100 Then
+                waterfall_row = 0
             End If
 
             ' Reassigning Image makes the PictureBox show the updated bitmap.
@@ -131,7 +131,7 @@ Partial Public Class Form1
             For frequencia = 0 To steps * 4 - 4 Step 4
 
                 xn = x + 1000 / steps
-                y = scale * (((((w(frequencia, m) + w(frequencia + 1, m) * 256) * (0.191187)) - 87.139634)) - dbmax)
+                y = scale * (((((w(frequencia, waterfall_row) + w(frequencia + 1, waterfall_row) * 256) * (0.191187)) - 87.139634)) - dbmax)
 
                 If y < 0 Then
                     y = 0
@@ -142,19 +142,19 @@ Partial Public Class Form1
                 End If
 
                 Dim pen2 As New Pen(colormap(255 - y))
-                grafico.DrawLine(pen2, x, m + 0, xn, m + 0)
+                grafico.DrawLine(pen2, x, waterfall_row + 0, xn, waterfall_row + 0)
                 pen2.Dispose()
 
                 x = x + 1000 / steps
 
             Next frequencia
 
-            grafico.DrawLine(cor_verde_escuro, 0, m + 1, 1000, m + 1)
+            grafico.DrawLine(cor_verde_escuro, 0, waterfall_row + 1, 1000, waterfall_row + 1)
 
-            m = m + 1
+            waterfall_row = waterfall_row + 1
 
-            If m > 500 Then
-                m = 0
+            If waterfall_row > 500 Then
+                waterfall_row = 0
             End If
 
             PictureBox1.Image = bmp
@@ -212,7 +212,7 @@ Partial Public Class Form1
             For frequencia = 0 To steps * 4 - 4 Step 4
 
                 xn = x + 1000 / steps
-                y = scale * (((((w(frequencia, m) + w(frequencia + 1, m) * 256) * (0.191187)) - 87.139634)) - dbmax)
+                y = scale * (((((w(frequencia, waterfall_row) + w(frequencia + 1, waterfall_row) * 256) * (0.191187)) - 87.139634)) - dbmax)
 
                 If y < 0 Then
                     y = 0
@@ -225,19 +225,19 @@ Partial Public Class Form1
                 Dim pen2 As New Pen(colormap(255 - y))
                 ' The mirrored x runs from 1000 down. The marker line and the legend are drawn
                 ' unmirrored.
-                grafico2.DrawLine(pen2, 1000 - x, m + 0, 1000 - xn, m + 0)
+                grafico2.DrawLine(pen2, 1000 - x, waterfall_row + 0, 1000 - xn, waterfall_row + 0)
                 pen2.Dispose()
 
                 x = x + 1000 / steps
 
             Next frequencia
 
-            grafico2.DrawLine(cor_verde_escuro, 0, m + 1, 1000, m + 1)
+            grafico2.DrawLine(cor_verde_escuro, 0, waterfall_row + 1, 1000, waterfall_row + 1)
 
-            m = m + 1
+            waterfall_row = waterfall_row + 1
 
-            If m > 100 Then
-                m = 0
+            If waterfall_row > 100 Then
+                waterfall_row = 0
             End If
 
             PictureBox2.Image = bmp2
@@ -275,7 +275,7 @@ Partial Public Class Form1
             For frequencia = 0 To steps * 4 - 4 Step 4
 
                 xn = x + 1000 / steps
-                y = scale * (((((w(frequencia, m) + w(frequencia + 1, m) * 256) * (0.191187)) - 87.139634)) - dbmax)
+                y = scale * (((((w(frequencia, waterfall_row) + w(frequencia + 1, waterfall_row) * 256) * (0.191187)) - 87.139634)) - dbmax)
 
                 If y < 0 Then
                     y = 0
@@ -286,19 +286,19 @@ Partial Public Class Form1
                 End If
 
                 Dim pen2 As New Pen(colormap(255 - y))
-                grafico.DrawLine(pen2, 1000 - x, m + 0, 1000 - xn, m + 0)
+                grafico.DrawLine(pen2, 1000 - x, waterfall_row + 0, 1000 - xn, waterfall_row + 0)
                 pen2.Dispose()
 
                 x = x + 1000 / steps
 
             Next frequencia
 
-            grafico.DrawLine(cor_verde_escuro, 0, m + 1, 1000, m + 1)
+            grafico.DrawLine(cor_verde_escuro, 0, waterfall_row + 1, 1000, waterfall_row + 1)
 
-            m = m + 1
+            waterfall_row = waterfall_row + 1
 
-            If m > 500 Then
-                m = 0
+            If waterfall_row > 500 Then
+                waterfall_row = 0
             End If
 
             PictureBox1.Image = bmp

@@ -88,9 +88,9 @@ Partial Public Class Form1
     ''' Assigning the result to this Single narrows it back.
     ''' </summary>
     Dim increment As Single
-    Dim c1 As String
-    Dim c2 As String
-    Dim c3 As String
+    Dim start_digits As String
+    Dim increment_digits As String
+    Dim steps_digits As String
     Dim offset As Integer
     Dim min_freq As Single
     Dim max_freq As Single
@@ -99,7 +99,7 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' All eight names are Single, because one As clause covers the whole list.
+    ''' All three are levels in dB relative to dbmax.
     ''' </summary>
     Dim treshold As Single
     Dim maxline As Single

@@ -180,13 +180,13 @@ Public Class MeasureTests
             OnUi(Sub()
                      f.TextBox26.Text = "100"
                      f.HScrollBar1.Value = 50
-                     Dim rows = CInt(GetField(f, "m"))
+                     Dim rows = CInt(GetField(f, "waterfall_row"))
                      Dim later = New System.Windows.Forms.Timer With {.Interval = 1000}
                      ' Stop is pressed in the pause between sweeps, where Play looks for it.
                      AddHandler later.Tick, Sub()
                                                If Not f.Timer1.Enabled Then later.Interval = 5 : Return
                                                later.Dispose()
-                                               seen = {f.Button50.Text, f.Label71.Text, f.Label72.Text, f.TextBox1.Text, f.TextBox2.Text, f.TextBox66.Text, CStr((CInt(GetField(f, "m")) - rows + 101) Mod 101)}
+                                               seen = {f.Button50.Text, f.Label71.Text, f.Label72.Text, f.TextBox1.Text, f.TextBox2.Text, f.TextBox66.Text, CStr((CInt(GetField(f, "waterfall_row")) - rows + 101) Mod 101)}
                                                f.Button51.PerformClick()
                                            End Sub
                      later.Start()
@@ -195,7 +195,7 @@ Public Class MeasureTests
                      Assert.Equal("Play", f.Button50.Text)
                      ' A waterfall row: the carrier hot at its column, the floor cold.
                      Dim waterfall = New Bitmap(f.PictureBox2.Image)
-                     Dim newest = Math.Max(CInt(GetField(f, "m")) - 1, 0)
+                     Dim newest = Math.Max(CInt(GetField(f, "waterfall_row")) - 1, 0)
                      Assert.True(waterfall.GetPixel(520, newest).R > 200 AndAlso waterfall.GetPixel(100, newest).R < 50)
                  End Sub)
             Assert.Contains(seen(0), lines)
