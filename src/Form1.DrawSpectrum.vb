@@ -11,12 +11,12 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Public Sub DrawSpectrum()
-        'Draw Spectrum Every Second
+        'Draw Spectrum on every Timer4 tick
         Dim channel_points As Integer
         Dim m2dbm As Single, point_dbm As Single
         Dim c, transponder_start, transponder_stop As Integer
         Dim save_x1, save_x2 As Single
-        Dim trace5_min, trace5_max As Single
+        Dim math_min, math_max As Single
         ' A zero or non-numeric TextBox26 skips the whole draw, including pending load, save and
         ' export requests.
         If Val(TextBox26.Text) = 0 Then Exit Sub
@@ -124,8 +124,8 @@ Partial Public Class Form1
             Dim total_mW, channel_power As Single
             If trace_selected = 7 Then
                 total_mW = 0
-                trace5_min = 9999
-                trace5_max = -9999
+                math_min = 9999
+                math_max = -9999
             End If
             '---
             For i = 0 To steps * 4 - 4 Step 4
@@ -387,11 +387,11 @@ Partial Public Class Form1
                     ' Only the MATH column is searched, so in other modes f_max keeps its last
                     ' value. Within a pass it is the highest point seen so far, and the bandwidth
                     ' markers below read it as their reference.
-                    If d(i, trace_selected) + d(i + 1, trace_selected) * 256 < trace5_min Then
-                        trace5_min = d(i, trace_selected) + d(i + 1, trace_selected) * 256
+                    If d(i, trace_selected) + d(i + 1, trace_selected) * 256 < math_min Then
+                        math_min = d(i, trace_selected) + d(i + 1, trace_selected) * 256
                     End If
-                    If d(i, trace_selected) + d(i + 1, trace_selected) * 256 > trace5_max Then
-                        trace5_max = d(i, trace_selected) + d(i + 1, trace_selected) * 256
+                    If d(i, trace_selected) + d(i + 1, trace_selected) * 256 > math_max Then
+                        math_max = d(i, trace_selected) + d(i + 1, trace_selected) * 256
                         f_max = i
                     End If
                 End If
@@ -834,7 +834,7 @@ Partial Public Class Form1
             'Draw length in meter of one channel
             If (CheckBox14.Checked) Then
                 ' The result is half of c / f, scaled by TextBox83 percent, with TextBox6 in MHz.
-                ' Example: 100 MHz and 66 give 3 × 0.66 / 2 = 0.990.
+                ' Example: 100 MHz and 66 give 2.998 × 0.66 / 2 = 0.989.
                 Label108.Text = Format(((299792458 / (Val(TextBox6.Text) * 1000000)) * (Val(TextBox83.Text) / 100)) / 2, "0.000")
             End If
 

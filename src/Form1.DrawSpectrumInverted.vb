@@ -14,7 +14,7 @@ Partial Public Class Form1
         ' returns.
         On Error GoTo err
 
-        Dim tresh_minmax As String = ""
+        Dim alarm_message As String = ""
         Dim Linia As String
 
         Dim spectrum_file As String
@@ -149,13 +149,13 @@ Partial Public Class Form1
                     m2 = scaley * ((d(i, marker_col) + d(i + 1, marker_col) * 256) * 0.191187 - 87.139634 - dbmax)
                     mdbm2 = ((d(i, marker_col) + d(i + 1, marker_col) * 256) * 0.191187 - 87.139634)
                 End If
-                Dim br As New SolidBrush(Form8.PictureBox2.BackColor)
-                Dim bg As New SolidBrush(Form8.PictureBox3.BackColor)
-                Dim bb As New SolidBrush(Form8.PictureBox4.BackColor)
-                Dim bp As New SolidBrush(Form8.PictureBox5.BackColor)
-                Dim bc As New SolidBrush(Form8.PictureBox6.BackColor)
-                Dim bb2 As New SolidBrush(Form8.PictureBox8.BackColor)
-                Dim bw As New SolidBrush(Form8.PictureBox9.BackColor)
+                Dim msolid1 As New SolidBrush(Form8.PictureBox2.BackColor)
+                Dim msolid2 As New SolidBrush(Form8.PictureBox3.BackColor)
+                Dim msolid3 As New SolidBrush(Form8.PictureBox4.BackColor)
+                Dim msolid4 As New SolidBrush(Form8.PictureBox5.BackColor)
+                Dim msolid5 As New SolidBrush(Form8.PictureBox6.BackColor)
+                Dim msolid6 As New SolidBrush(Form8.PictureBox8.BackColor)
+                Dim msolid7 As New SolidBrush(Form8.PictureBox9.BackColor)
 
                 'Tracering
                 '- - - - - - - - - - -
@@ -165,31 +165,31 @@ Partial Public Class Form1
                 If del_spectrum = False And CheckBox1.Checked = True Then
                     ' Height 4000 fills from the point down past the bottom edge, drawing the
                     ' trace as a filled area.
-                    grafico.FillRectangle(bb2, trace5(n).X, trace5(n).Y, 1, 4000)
+                    grafico.FillRectangle(msolid6, trace5(n).X, trace5(n).Y, 1, 4000)
                 End If
 
                 trace3(n).X = 1000 - x
                 trace3(n).Y = scaley * ((d(i, 3) + d(i + 1, 3) * 256) * 0.191187 - 87.139634 - dbmax)
                 If Button28.BackColor <> Color.Gray And CheckBox1.Checked = True Then
-                    grafico.FillRectangle(bb, trace3(n).X, trace3(n).Y, 1, 4000)
+                    grafico.FillRectangle(msolid3, trace3(n).X, trace3(n).Y, 1, 4000)
                 End If
 
                 trace4(n).X = 1000 - x
                 trace4(n).Y = scaley * ((d(i, 4) + d(i + 1, 4) * 256) * 0.191187 - 87.139634 - dbmax)
                 If Button31.BackColor <> Color.Gray And CheckBox1.Checked = True Then
-                    grafico.FillRectangle(bp, trace4(n).X, trace4(n).Y, 1, 4000)
+                    grafico.FillRectangle(msolid4, trace4(n).X, trace4(n).Y, 1, 4000)
                 End If
 
                 trace1(n).X = 1000 - x
                 trace1(n).Y = scaley * ((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634 - dbmax)
                 If Button21.BackColor <> Color.Gray And CheckBox1.Checked = True Then
-                    grafico.FillRectangle(br, trace1(n).X, trace1(n).Y, 1, 4000)
+                    grafico.FillRectangle(msolid1, trace1(n).X, trace1(n).Y, 1, 4000)
                 End If
 
                 trace2(n).X = 1000 - x
                 trace2(n).Y = scaley * ((d(i, 2) + d(i + 1, 2) * 256) * 0.191187 - 87.139634 - dbmax)
                 If Button22.BackColor <> Color.Gray And CheckBox1.Checked = True Then
-                    grafico.FillRectangle(bg, trace2(n).X, trace2(n).Y, 1, 4000)
+                    grafico.FillRectangle(msolid2, trace2(n).X, trace2(n).Y, 1, 4000)
                 End If
                 If Button92.BackColor = Color.LightGray And Form6.CheckBox1.Checked = False Then
                     Dim operand1_name As String = ""
@@ -288,7 +288,7 @@ Partial Public Class Form1
                     grafico.DrawString(operand1_name & math_operator & operand2_name, New Font("Tahoma", 10), Brushes.White, New Point(110, 10))
 
                     If CheckBox1.Checked = True Then
-                        grafico.FillRectangle(bc, trace6(n).X, trace6(n).Y, 1, 4000)
+                        grafico.FillRectangle(msolid5, trace6(n).X, trace6(n).Y, 1, 4000)
                     End If
 
 
@@ -451,7 +451,7 @@ Partial Public Class Form1
                 trace8(n).Y = scaley * (trace7(n, 2) - dbmax)
                 If CheckBox1.Checked = True And (CheckBox1.Checked = True And (Button93.BackColor = Color.Orange Or Button95.BackColor = Color.Orange Or Button96.BackColor = Color.Orange Or Button97.BackColor = Color.Orange Or Button98.BackColor = Color.Orange)) Then
 
-                    grafico.FillRectangle(bw, trace8(n).X, trace8(n).Y, 1, 4000)
+                    grafico.FillRectangle(msolid7, trace8(n).X, trace8(n).Y, 1, 4000)
 
                 End If
 
@@ -544,11 +544,11 @@ Partial Public Class Form1
                             ' Format uses. Every point out of limits adds one list entry per
                             ' frame.
                             ListBox2.Items.Add(DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm")
-                            tresh_minmax = DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
+                            alarm_message = DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
                             alarm = True
                         Else
                             ListBox2.Items.Add(DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format((x * ((freq2 - freq1) / 1000) + freq1), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm")
-                            tresh_minmax = DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
+                            alarm_message = DateTime.Now.ToString & " - MAX Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
                             alarm = True
                         End If
 
@@ -560,11 +560,11 @@ Partial Public Class Form1
                             If Val(TextBox7.Text) <> 0 Then
 
                                 ListBox2.Items.Add(DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm")
-                                tresh_minmax = DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
+                                alarm_message = DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
                                 alarm = True
                             Else
                                 ListBox2.Items.Add(DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format((x * ((freq2 - freq1) / 1000) + freq1), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm")
-                                tresh_minmax = DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
+                                alarm_message = DateTime.Now.ToString & " - MIN Treshold Alarm at:" & Replace(Format(Math.Abs(x * ((freq2 - freq1) / 1000) + freq1 + Val(TextBox7.Text)), "00000.000"), ",", ".") & " MHz - " & Format((d(i, 1) + d(i + 1, 1) * 256) * 0.191187 - 87.139634, ".0") & " dBm"
                                 alarm = True
                             End If
 
@@ -690,7 +690,7 @@ Partial Public Class Form1
 
                 End If
 
-                br.Dispose() : bg.Dispose() : bb.Dispose() : bp.Dispose() : bc.Dispose() : bb2.Dispose() : bw.Dispose()
+                msolid1.Dispose() : msolid2.Dispose() : msolid3.Dispose() : msolid4.Dispose() : msolid5.Dispose() : msolid6.Dispose() : msolid7.Dispose()
                 x = x + 1000 / steps
                 n = n + 1
                 ' The trace arrays hold ComboBox8 points; a sweep of more points ends the loop there.
@@ -872,7 +872,7 @@ Partial Public Class Form1
                     My.Computer.Audio.Play("alarm.wav", AudioPlayMode.Background)
                     If CheckBox5.Checked = True Then
                         bmp.Save("alarm.png", System.Drawing.Imaging.ImageFormat.Png)
-                        send_alarm_mail(tresh_minmax)
+                        send_alarm_mail(alarm_message)
                     End If
                 End If
 

@@ -84,7 +84,7 @@ Partial Public Class Form1
             Next frequencia
 
             ' The marker line one row below the new row shows where the next sweep will go. At the
-            ' last row it lands one past it, so the bitmap needs that extra row.
+            ' last row it lands one past the bitmap's edge and is not seen.
             grafico2.DrawLine(cor_verde_escuro, 0, waterfall_row + 1, 1000, waterfall_row + 1)
 
             waterfall_row = waterfall_row + 1
@@ -318,7 +318,7 @@ Partial Public Class Form1
             Exit Sub
         End If
 
-        ' center is True only while the two result fields are being written.
+        ' center is True only while the three result fields are being written.
         center = True
 
         Dim min As String = TextBox1.Text
